@@ -1,0 +1,66 @@
+Partial Friend Class f77EstatisticasEscolaridade
+    Inherits VBLibrary.VB6Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents PL1 As CRPLst80.PL
+    Public WithEvents subTitulo As VBLibrary.VB6TextBox
+    Public WithEvents Frame7 As VBLibrary.VB6Frame
+    Public WithEvents CRFILIAL1 As CRSelFilial80.CRFILIAL
+    Public WithEvents cmdPLst_000 As VBLibrary.VB6CommandButton
+    Public WithEvents txNomeArea As VBLibrary.VB6TextBox
+    Public WithEvents cmdPLst_001 As VBLibrary.VB6CommandButton
+    Public WithEvents txNomeLotacao As VBLibrary.VB6TextBox
+    Public WithEvents Label2 As VBLibrary.VB6Label
+    Public WithEvents Label1 As VBLibrary.VB6Label
+    Public WithEvents Label3 As VBLibrary.VB6Label
+    Public WithEvents Picture1 As VBLibrary.VB6PictureBox
+    Public WithEvents lblTitulo As VBLibrary.VB6Label
+    Public WithEvents Label96 As VBLibrary.VB6Label
+    Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+    Public WithEvents SSTab1 As VBLibrary.VB6SSTab
+    Public WithEvents SSTab1_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents Frame3 As VBLibrary.VB6Frame
+    Public WithEvents opAndamento_004 As VBLibrary.VB6OptionButton
+    Public WithEvents opAndamento_003 As VBLibrary.VB6OptionButton
+    Public WithEvents opAndamento_002 As VBLibrary.VB6OptionButton
+    Public WithEvents opAndamento_000 As VBLibrary.VB6OptionButton
+    Public WithEvents opAndamento_001 As VBLibrary.VB6OptionButton
+    Public WithEvents frPadrão As VBLibrary.VB6Frame
+    Public WithEvents opAnSin_001 As VBLibrary.VB6OptionButton
+    Public WithEvents opAnSin_003 As VBLibrary.VB6OptionButton
+    Public WithEvents opAnSin_004 As VBLibrary.VB6OptionButton
+    Public WithEvents opAnSin_000 As VBLibrary.VB6OptionButton
+    Public WithEvents opAnSin_002 As VBLibrary.VB6OptionButton
+    Public WithEvents Frame2 As VBLibrary.VB6Frame
+    Public WithEvents optOpcEmis_002 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpcEmis_001 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpcEmis_000 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpcEmis_003 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpcEmis_004 As VBLibrary.VB6OptionButton
+    Public WithEvents Frame1 As VBLibrary.VB6Frame
+    Public WithEvents optOpc_000 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpc_001 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpc_002 As VBLibrary.VB6OptionButton
+    Public WithEvents optOpc_003 As VBLibrary.VB6OptionButton
+    Public WithEvents SSTab1_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents lstEmpresas As VBLibrary.VB6CheckedListBox
+    Public WithEvents CmdSelTodosEmp As VBLibrary.VB6CommandButton
+    Public WithEvents cmdDesmTodosEmp As VBLibrary.VB6CommandButton
+    Public WithEvents SSTab1_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents lstTpPes As VBLibrary.VB6CheckedListBox
+    Public WithEvents cmdSelTodos As VBLibrary.VB6CommandButton
+    Public WithEvents cmdDesmTodos As VBLibrary.VB6CommandButton
+    Public WithEvents SSTab1_TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents lstGrupoCursos As VBLibrary.VB6CheckedListBox
+    Public WithEvents cmdSelTodosGrpCursos As VBLibrary.VB6CommandButton
+    Public WithEvents cmdDesmTodosGrpCursos As VBLibrary.VB6CommandButton
+    Public WithEvents SSTab1_TabPage4 As System.Windows.Forms.TabPage
+    Public WithEvents lstGrauInstr As VBLibrary.VB6CheckedListBox
+    Public WithEvents cmdSelTodosGrInstr As VBLibrary.VB6CommandButton
+    Public WithEvents cmdDesmTodosGrInstr As VBLibrary.VB6CommandButton
+    Public WithEvents SSTab1_TabPage5 As System.Windows.Forms.TabPage
+    Public WithEvents LstSituacao As VBLibrary.VB6CheckedListBox
+    Public WithEvents cmdSelTodosSituacao_005 As VBLibrary.VB6CommandButton
+    Public WithEvents cmdDesmTodosSituacao_005 As VBLibrary.VB6CommandButton
+    Public WithEvents SSTab1_TabPage6 As System.Windows.Forms.TabPage
+#End Region 
+End Class
