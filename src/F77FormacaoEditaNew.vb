@@ -104,6 +104,124 @@ Partial Friend Class f77FormacaoEditaNew
 
     End Sub
 
+    Private Sub CRTBAR1_Clicado(ByVal Button As VB6Button)
+        '-------------------------------------------------------------------------------
+        On Error GoTo L_Erro
+
+        Dim viRetorno As Short
+        Dim vDataOK As String
+        Select Case Button.Key
+            Case "SAI" 'SAIR
+                VB6Methods.Unload6(Me)
+                Exit Sub
+
+            Case "CANCELA" 'CANCELA
+                CRTBAR1.CR_SetBarra("00022")
+                ' Cancelling a new record closes the form; cancelling an edit reloads the record.
+                If liModoEdicao = 1 Then
+                    A_CCrl.CV_colRetorno = False
+                    VB6Methods.Unload6(Me)
+                    Exit Sub
+                Else
+                    txNroSeq.Text = A_CCrl.CV_colNroSeq
+                    sMostraTela(0)
+                End If
+
+            Case "SALVA" 'SALVAR
+                If Trim(txDenominacao.Text) = "" Then
+                    CR77Lib.oErr.CR_Msg(14, vbCritical, "Crítica")
+                    txDenominacao.SetFocus()
+                    Exit Sub
+                End If
+                If txDataInicio.Text <> "" Then
+                    vDataOK = txDataInicio.Text
+                    If Not fVerificaData(vDataOK) Then
+                        txDataInicio.SetFocus()
+                        Exit Sub
+                    End If
+                    txDataInicio.Text = vDataOK
+                End If
+                If txDtInterrupcao.Text <> "" Then
+                    vDataOK = txDtInterrupcao.Text
+                    If Not fVerificaData(vDataOK) Then
+                        txDtInterrupcao.SetFocus()
+                        Exit Sub
+                    End If
+                    txDtInterrupcao.Text = vDataOK
+                End If
+                If txDataTermino.Text <> "" Then
+                    vDataOK = txDataTermino.Text
+                    If Not fVerificaData(vDataOK) Then
+                        txDataTermino.SetFocus()
+                        Exit Sub
+                    End If
+                    txDataTermino.Text = vDataOK
+                End If
+                If (opBolsa(0).Value And Trim(txPercBolsa.Text) <> "" And Not VB6Methods.IsNumeric6(txPercBolsa.Text)) Then
+                    CR77Lib.oErr.CR_Msg(24, vbInformation, "Crítica")
+                    txPercBolsa.SetFocus()
+                    Exit Sub
+                End If
+                If (opAjuda(0).Value And Trim(txPercAjuda.Text) <> "" And Not VB6Methods.IsNumeric6(txPercAjuda.Text)) Then
+                    CR77Lib.oErr.CR_Msg(24, vbInformation, "Crítica")
+                    txPercAjuda.SetFocus()
+                    Exit Sub
+                End If
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+                With oEscolar
+                    .CodPessoa = A_CCrl.CV_colCodPessoa
+                    .NroSequencial = CShort(txNroSeq.Text)
+                    .GrupoCursos = sGrupoCursos
+                    .CodCurso = sCodCurso
+                    .NomeCurso = txDenominacao.Text
+                    .GrauInstrucao = txGrauInstrucao.Text
+                    .CodNivelCurso = txNivel.Text
+                    .Enfase = txEnfase.Text
+                    .Entidade = txEntidade.Text
+                    .Cidade = txCidade.Text
+                    .Estado = txEstado.Text
+                    .Pais = txPais.Text
+                    .DataInicio = txDataInicio.Text
+                    .DataInterrupcao = txDtInterrupcao.Text
+                    .FaseCurso = txFaseCurso.Text
+                    .DataTermino = txDataTermino.Text
+                    ' Option values are stored as the option's index plus one, 0 for none, as
+                    ' sMostraTela reads them back.
+                    .InstitPublicaPrivada = If(opTpInstit(0).Value, 1, If(opTpInstit(1).Value, 2, 0))
+                    .PeriodoMTN = If(opPerCurso(0).Value, 1, If(opPerCurso(1).Value, 2, If(opPerCurso(2).Value, 3, 0)))
+                    .Situacao = If(opAndamento(0).Value, 1, If(opAndamento(1).Value, 2, If(opAndamento(2).Value, 3, 4)))
+                    .IdBolsa = If(opBolsa(0).Value, 1, 0)
+                    .PercBolsa = If(opBolsa(0).Value And Trim(txPercBolsa.Text) <> "", CDbl(txPercBolsa.Text), 0)
+                    .IdAjFund = If(opAjuda(0).Value, 1, 0)
+                    .PercAjFund = If(opAjuda(0).Value And Trim(txPercAjuda.Text) <> "", CDbl(txPercAjuda.Text), 0)
+                    If HSIS.CustomID = "CST0003" Then
+                        .SitValidade = If(optSitValidade(0).Value, 1, If(optSitValidade(1).Value, 2, If(optSitValidade(2).Value, 3, 0)))
+                    End If
+                    If HSIS.CustomID = "CST0139" Then
+                        .DtValidada = chkDtValidada.Value
+                    End If
+                    .Observacao = txObservacao.Text
+                    .Status = 1
+                    viRetorno = .BuscaChave()
+                    .Salva((liModoEdicao))
+                    If .Retorno = 0 Then
+                        CR77Lib.oAudit.CR_Registra("Currículo/Formação Escolar/" & If(liModoEdicao = 1, "Inclui/", "Edita/") & "Matr.: " & A_CCrl.CV_colNroMatric & "/Seq.:" & A_CCrl.CV_colNroSeq)
+                        liModoEdicao = 0
+                        A_CCrl.CV_colRetorno = True
+                        CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_SAI)
+                    End If
+                End With
+
+        End Select
+Final:
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+L_Erro:
+        viRetorno = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
+        Resume Final
+
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         Call CR77Lib.setaHelpContextID(Me)
         Call CR77LibView.CR_s76CenterForm(Me)

@@ -70,6 +70,55 @@ Ver_Erro:
 		Resume Fim_Exec
 	End Sub
 	
+	Private Sub cmdImporta_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+		Dim iRed As Short
+		
+		On Error GoTo Ver_Erro
+		
+		If sTipoPessoa = "" Then
+			VB6Methods.MsgBox6("Selecione o Tipo de Pessoa!", MsgBoxStyle.Critical, "Crítica")
+			Exit Sub
+		End If
+		If iNroFilial = 0 Then
+			VB6Methods.MsgBox6("Selecione a Filial!", MsgBoxStyle.Critical, "Crítica")
+			Exit Sub
+		End If
+		
+		Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+		cmdImporta.Enabled = False
+		oImp = New o76CVImporta
+		With oImp
+			.DBConexaoOrigem = impCnx
+			.DBClasseOrigem = iClasseBDOrigem
+			.DSN = Login.DSN
+			.DBConexao = HSIS.BDConexao
+			.DBClasse = HSIS.BDClasse
+			.CodEmpresa = HSIS.CodEmpresa
+			.NroEstacao = HSIS.NroEstacao
+			.DirTemp = HSIS.DiretorioTemp
+			.NroFilial = iNroFilial
+			.NroFilialChave = iNroFilial
+			.TipoPessoa = sTipoPessoa
+			.CodAgrupMatr = sCodAgrupMatr
+			.NaturezaPessoa = iNatPessoa
+			.TipoCadastro = iTipoCadastro
+			.Reprocessa = chkReprocessa.Value
+			.DesprezaMapa = chkCargos.Value
+			' 1 is "Despreza e continua na próxima ocorrência", 0 "Interrompe o processo".
+			.TratamentoErro = If(optErro(1).Value, 1, 0)
+			.Importa()
+		End With
+		
+Fim_Exec: 
+		cmdImporta.Enabled = True
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+		Exit Sub
+		
+Ver_Erro: 
+		iRed = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Importação", 0)
+		Resume Fim_Exec
+	End Sub
+	
 	Private Sub CRFILIAL1_Erro(ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String, ByVal Tipo As Short) Handles CRFILIAL1.Erro
 		Dim iRed As Short
 		iRed = oErr.CR_ExibeErros(CodErro, Descricao, 16, OndeOcorreu, Tipo)
@@ -177,6 +226,17 @@ Ver_Erro:
 		impCnx = Nothing
 		oImp = Nothing
 		I_ProcGeracaoAtivo = I_ProcGeracaoAtivo - 1 'permite REAbertura do Arq.Progresso
+	End Sub
+	
+	Private Sub oImp_Status(ByVal Codigo As Integer, ByVal Descricao As String, ByVal Titulo As String, ByVal Tipo As CRLib80.crEnumTipoErro) Handles oImp.Status
+		Dim iRed As Short
+		' Code 0 is the end-of-import notice; any other code is the error that stopped it.
+		If Codigo = 0 Then
+			iRed = VB6Methods.MsgBox6("Importação concluída.", MsgBoxStyle.Information, Titulo)
+		Else
+			iRed = oErr.CR_ExibeErros(Codigo, Descricao, 16, Titulo, 0)
+		End If
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 	End Sub
 	
 	Private Sub oImp_Progresso(ByVal Total As Integer, ByVal Cont As Integer, ByVal GFlood As Short, ByVal Flood As Short, ByRef Cancela As Boolean) Handles oImp.Progresso

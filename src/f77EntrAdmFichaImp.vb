@@ -350,9 +350,9 @@ L1:
                 ' Employees are filtered on contract start and candidates on registration date.
                 ' The range is inclusive at both ends and is built from Year, Month and Day, so an
                 ' entry of 05/03 in the start box becomes Date(year,3,5).
-                sSelFormula = sSelFormula & " AND {PESSOA_FUNC.pfuDtInicioContrato} in " & "Date(" & Year(DataInicio) & "," & Month(DataInicio) & "," & Day(DataInicio) & ") to " & " Date(" & Year(DataFinal) & "," & Month(DataFinal) & "," & Day(DataFinal) & ")"
+                sSelFormula = sSelFormula & " AND {PESSOA_FUNC.pfuDtInicioContrato} in " & "Date(" & Year(DataInicio) & "," & Month(DataInicio) & "," & DateAndTime.Day(DataInicio) & ") to " & " Date(" & Year(DataFinal) & "," & Month(DataFinal) & "," & DateAndTime.Day(DataFinal) & ")"
 			Else
-                sSelFormula = sSelFormula & " AND {PESSOA_CANDIDATO.pcaDtRegistro} in " & "Date(" & Year(DataInicio) & "," & Month(DataInicio) & "," & Day(DataInicio) & ") to " & " Date(" & Year(DataFinal) & "," & Month(DataFinal) & "," & Day(DataFinal) & ")"
+                sSelFormula = sSelFormula & " AND {PESSOA_CANDIDATO.pcaDtRegistro} in " & "Date(" & Year(DataInicio) & "," & Month(DataInicio) & "," & DateAndTime.Day(DataInicio) & ") to " & " Date(" & Year(DataFinal) & "," & Month(DataFinal) & "," & DateAndTime.Day(DataFinal) & ")"
 			End If
 			
 			' Branch limits to the chosen branch and "Colaborador selecionado" to one person.

@@ -15,9 +15,9 @@ Partial Friend Class f77ImportacaoTXT
     Private iNroFilial As Short
 
     Private Sub cbTipoPessoa_Click() Handles cbTipoPessoa.Click
-        Dim objTipoPessoa As o77TipoPessoa
+        Dim objTipoPessoa As oTipoPessoa
 
-        objTipoPessoa = New o77TipoPessoa
+        objTipoPessoa = New oTipoPessoa
 
         objTipoPessoa.BD = CR77LibLogin.HSIS.BDConexao
 
@@ -156,6 +156,78 @@ L0:
 L1:
         CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
         Resume L0
+    End Sub
+
+    Private Sub cmdImporta_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+        Dim iRetErro As Short
+
+        On Error GoTo TrataErro
+
+        If sTipoPessoa = "" Then
+            VB6Methods.MsgBox6("Selecione o Tipo de Pessoa!", MsgBoxStyle.Critical, "Crítica")
+            Exit Sub
+        End If
+        If iNroFilial = 0 Then
+            VB6Methods.MsgBox6("Selecione a Filial!", MsgBoxStyle.Critical, "Crítica")
+            Exit Sub
+        End If
+        If Trim(TxtDir.Text) = "" Then
+            VB6Methods.MsgBox6("Informe o diretório dos arquivos!", MsgBoxStyle.Critical, "Crítica")
+            Exit Sub
+        End If
+
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        cmdImporta.Enabled = False
+        oImp = New o77CVImportaTXT
+        With oImp
+            .DBConexao = HSIS.BDConexao
+            .DBClasse = HSIS.BDClasse
+            .CodEmpresa = HSIS.CodEmpresa
+            .CdCustom = HSIS.CustomID
+            .CodProcessoSeletivo = txCdProcesso.Text
+            .NroFilial = iNroFilial
+            .NroFilialChave = iNroFilial
+            .NroEstacao = HSIS.NroEstacao
+            .DesprezaMapa = chkCargos.Value
+            .Reprocessa = chkReprocessa.Value
+            .TipoPessoa = sTipoPessoa
+            .CodAgrupMatr = sCodAgrupMatr
+            .NaturezaPessoa = iNatPessoa
+            .TipoCadastro = iTipoCadastro
+            ' 1 is "Despreza e continua na próxima ocorrência", 0 "Interrompe o processo".
+            .TratamentoErro = If(optErro(1).Value, 1, 0)
+            .DirTemp = HSIS.DiretorioTemp
+            .DSN = HSIS.BDDSN
+            .DirArqs = TxtDir.Text
+            .FormacaoEscolar = ChkFormacaoEscolar.Value
+            .Curso = ChkCursos.Value
+            .Experiencia = ChkExperiencia.Value
+            .Referencia = ChkReferencia.Value
+            .AInteresse = ChkAreaInteresse.Value
+            .OutrasExp = ChkOutrasExp.Value
+            .ConhecEsp = ChkConhecEsp.Value
+            .Importa()
+        End With
+
+TrataSaida:
+        cmdImporta.Enabled = True
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+TrataErro:
+        iRetErro = oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Importação", 0)
+        Resume TrataSaida
+    End Sub
+
+    Private Sub oImp_Status(ByVal Codigo As Integer, ByVal Descricao As String, ByVal Titulo As String, ByVal Tipo As CRLib80.crEnumTipoErro) Handles oImp.Status
+        Dim iRetErro As Short
+        ' Code 0 is the end-of-import notice; any other code is the error that stopped it.
+        If Codigo = 0 Then
+            iRetErro = VB6Methods.MsgBox6("Importação concluída.", MsgBoxStyle.Information, Titulo)
+        Else
+            iRetErro = oErr.CR_ExibeErros(Codigo, Descricao, vbCritical, Titulo, 0)
+        End If
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
     End Sub
 
     Private Sub CRTPES1_Erro(ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String, ByVal Tipo As Short)

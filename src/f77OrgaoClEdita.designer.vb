@@ -17,6 +17,7 @@ Partial Class f77OrgaoClEdita
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -24,6 +25,7 @@ Partial Class f77OrgaoClEdita
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(f77OrgaoClEdita))
         Me.cmdAtualizaCadastro = New VBLibrary.VB6CommandButton()
         Me.cmdPlist_001 = New VBLibrary.VB6CommandButton()

@@ -50,6 +50,81 @@ Friend Class f77OrgaoClEdita
 
     End Sub
 
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+        On Error GoTo L_Erro
+
+        Dim viRetorno As Short
+        Select Case Button.Key
+            Case "SAI"
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+
+            Case "CANCELA"
+                CRTBAR1.CR_SetBarra("00022")
+                ' Cancelling a new record closes the form; cancelling an edit reloads the record.
+                If liModoEdicao = 1 Then
+                    A_CCrl.CV_colRetorno = False
+                    VBLibrary.VB6Methods.Unload6(Me)
+                    Exit Sub
+                Else
+                    Me.txNroSeq.Text = CStr(A_CCrl.CV_colNroSeq)
+                    Call sMostraTela(0)
+                End If
+
+            Case "SALVA"
+                If Trim(Me.txSigla.Text) = "" Then
+                    Call oErr.CR_Msg(24, 16, "Crítica")
+                    Me.cmdPlist(0).SetFocus()
+                    Exit Sub
+                End If
+                If oModObj.GetTextBoxValue(Me.txEmissao) <> "" AndAlso Not VBLibrary.VB6Methods.IsDate6(Me.txEmissao.FormattedText) Then
+                    Call oErr.CR_Msg(22, 16, "Crítica")
+                    Me.txEmissao.SetFocus()
+                    Exit Sub
+                End If
+                If oModObj.GetTextBoxValue(Me.txValidade) <> "" AndAlso Not VBLibrary.VB6Methods.IsDate6(Me.txValidade.FormattedText) Then
+                    Call oErr.CR_Msg(22, 16, "Crítica")
+                    Me.txValidade.SetFocus()
+                    Exit Sub
+                End If
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                With oOrgaoClasse
+                    .CodPessoa = A_CCrl.CV_colCodPessoa
+                    .NroSequencial = CShort(Me.txNroSeq.Text)
+                    .CodOrgaoClasse = Me.txSigla.Text
+                    .NomeConselho = Me.txConselho.Text
+                    .NroRegistro = Me.txRegistro.Text
+                    .DTEmissao = If(oModObj.GetTextBoxValue(Me.txEmissao) = "", "", Me.txEmissao.FormattedText)
+                    .DTValidade = If(oModObj.GetTextBoxValue(Me.txValidade) = "", "", Me.txValidade.FormattedText)
+                    .DTAtualizacao = VBLibrary.VB6Methods.Format6(Today, "dd/mm/yyyy")
+                    .Estado = Me.txEstado.Text
+                    .Transferencia = CShort(Me.chkTransferencia.Value)
+                    .EstTransfer = Me.txEstadoTrans.Text
+                    .Aprovacao = If(Me.optAprovado.Value, 1, If(Me.optPendente.Value, 2, 3))
+                    ' The note is kept in four slices of 250 characters, joined again on load.
+                    .Observacao1 = Mid(Me.txtObservacao.Text, 1, 250)
+                    .Observacao2 = Mid(Me.txtObservacao.Text, 251, 250)
+                    .Observacao3 = Mid(Me.txtObservacao.Text, 501, 250)
+                    .Observacao4 = Mid(Me.txtObservacao.Text, 751, 250)
+                    viRetorno = .BuscaChave()
+                    .Salva(liModoEdicao)
+                    If .Retorno = 0 Then
+                        oAudit.CR_Registra("Currículo/Órgão de Classe/" & If(liModoEdicao = 1, "Inclui/", "Edita/") & "Matr.: " & A_CCrl.CV_colNroMatric & "/Seq.:" & A_CCrl.CV_colNroSeq)
+                        liModoEdicao = 0
+                        A_CCrl.CV_colRetorno = True
+                        Me.cmdAtualizaCadastro.Enabled = True
+                        CRTBAR1.CR_SetBarra("00022")
+                    End If
+                End With
+        End Select
+Final:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+L_Erro:
+        viRetorno = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+        Resume Final
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         Call CR77Lib.setaHelpContextID(Me)
         ' Centres the form on the main MDI window, overriding the designer's screen centring.

@@ -155,6 +155,158 @@ ErrorHandler:
     End Sub
 	
 	'========================================================================
+	Private Sub CRTBAR1_Clicado(ByVal Button As VB6Button)
+		On Error GoTo ErrorHandler
+
+		Select Case Button.Key
+			Case "SAI"
+				VB6Methods.Unload6(Me)
+				Exit Sub
+
+			Case "INCLUI"
+				If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivGravar, 0) Then
+					Exit Sub
+				End If
+				sLimpaEdicao()
+				liModoEdicao = 1
+				frEdicao.Enabled = True
+				frEdicao.Caption = "Inclusão"
+				txTipo.Enabled = True
+				grTipo.Enabled = False
+				CRTBAR1.CR_SetBarra("22221")
+				txTipo.SetFocus()
+
+			Case "EDITA"
+				If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivGravar, 0) Then
+					Exit Sub
+				End If
+				With oTpOcor
+					.CodEmpresa = HSIS.CodEmpresa
+					.NroFilial = cbFilial.ItemData(cbFilial.ListIndex)
+					.Codigo = sCodTipo
+					.TotalSet = False
+					.MontaSet()
+					If .Retorno = 0 Then
+						' lfLoading keeps the Change handlers from enabling Gravar while the record
+						' is copied into the fields.
+						lfLoading = True
+						txTipo.Text = .Codigo
+						txDenom.Text = .Denominacao
+						txEndereco.Text = .Endereco1 & .Endereco2
+						txNroAgDia.Text = CStr(.NroMaxAgDia)
+						txNroAgHora.Text = CStr(.NroMaxAgHora)
+						opAgDia(If(.AcaoAgMaxDia = 0, 0, 1)).Value = True
+						opAgHora(If(.AcaoAgMaxHora = 0, 0, 1)).Value = True
+						chkSuspensao.Value = If(.Status = 1, 1, 0)
+						lfLoading = False
+						liModoEdicao = 0
+						frEdicao.Enabled = True
+						frEdicao.Caption = "Alteração"
+						txTipo.Enabled = False
+						grTipo.Enabled = False
+						CRTBAR1.CR_SetBarra("22221")
+					End If
+				End With
+
+			Case "SALVA"
+				If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivGravar, 0) Then
+					Exit Sub
+				End If
+				If Trim(txTipo.Text) = "" Then
+					oErr.CR_Msg(14, 16, "Crítica")
+					txTipo.SetFocus()
+					Exit Sub
+				End If
+				If Trim(txDenom.Text) = "" Then
+					oErr.CR_Msg(14, 16, "Crítica")
+					txDenom.SetFocus()
+					Exit Sub
+				End If
+				If Trim(txNroAgDia.Text) <> "" And Not VB6Methods.IsNumeric6(txNroAgDia.Text) Then
+					oErr.CR_Msg(24, 16, "Crítica")
+					txNroAgDia.SetFocus()
+					Exit Sub
+				End If
+				If Trim(txNroAgHora.Text) <> "" And Not VB6Methods.IsNumeric6(txNroAgHora.Text) Then
+					oErr.CR_Msg(24, 16, "Crítica")
+					txNroAgHora.SetFocus()
+					Exit Sub
+				End If
+				Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+				With oTpOcor
+					.CodEmpresa = HSIS.CodEmpresa
+					.NroFilial = cbFilial.ItemData(cbFilial.ListIndex)
+					.Codigo = Trim(txTipo.Text)
+					.Denominacao = txDenom.Text
+					' The address is kept in two parts of 250 characters.
+					.Endereco1 = Mid(txEndereco.Text, 1, 250)
+					.Endereco2 = Mid(txEndereco.Text, 251, 250)
+					.NroMaxAgDia = CShort(Val(txNroAgDia.Text))
+					.NroMaxAgHora = CShort(Val(txNroAgHora.Text))
+					' "Alertar e Liberar" is 0 and "Alertar e Restringir" 1, as sMostraGrid shows.
+					.AcaoAgMaxDia = If(opAgDia(1).Value, 1, 0)
+					.AcaoAgMaxHora = If(opAgHora(1).Value, 1, 0)
+					.Status = If(chkSuspensao.Value = 1, 1, 0)
+					.BuscaChave()
+					.Salva(liModoEdicao)
+					If .Retorno = 0 Then
+						oAudit.CR_Registra("TiposAgendamento/" & If(liModoEdicao = 1, "Inclui", "Edita") & "/Filial: " & .NroFilial & "/Código: " & .Codigo)
+						CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crTBDesfazer)
+					End If
+				End With
+
+			Case "EXCLUI"
+				If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExcluir, 0) Then
+					Exit Sub
+				End If
+				If oErr.CR_Msg(12, 292, "Exclusão de Tipo de Agendamento") <> vbYes Then
+					Exit Sub
+				End If
+				Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+				With oTpOcor
+					.CodEmpresa = HSIS.CodEmpresa
+					.NroFilial = cbFilial.ItemData(cbFilial.ListIndex)
+					.Codigo = sCodTipo
+					.Exclui()
+					If .Retorno = 0 Then
+						oAudit.CR_Registra("TiposAgendamento/Exclui/Filial: " & .NroFilial & "/Código: " & sCodTipo)
+						CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crTBDesfazer)
+					End If
+				End With
+
+			Case "CANCELA"
+				sLimpaEdicao()
+				liModoEdicao = 0
+				frEdicao.Enabled = False
+				frEdicao.Caption = "<>"
+				grTipo.Enabled = True
+				sMostraGrid()
+		End Select
+
+LbExit:
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+		Exit Sub
+
+ErrorHandler:
+		oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
+		Resume LbExit
+	End Sub
+
+	Private Sub sLimpaEdicao()
+		lfLoading = True
+		txTipo.Text = ""
+		txDenom.Text = ""
+		txEndereco.Text = ""
+		TxEnderecoGrid.Text = ""
+		txNroAgDia.Text = ""
+		txNroAgHora.Text = ""
+		opAgDia(0).Value = True
+		opAgHora(0).Value = True
+		chkSuspensao.Value = 0
+		lfLoading = False
+	End Sub
+
+	'========================================================================
 	Private Sub Form_Load() Handles MyBase.Load
 		
 		Call setaHelpContextID(Me)
