@@ -388,7 +388,7 @@ Namespace Global
 
         ''' <summary>Folder of the program (reports, help and images lie beside it).</summary>
         Friend Function CR_fDiretorioPrograma() As String
-            Return Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
+            Return AppDomain.CurrentDomain.BaseDirectory
         End Function
 
         '------------------------------------------------------------------------------
@@ -469,6 +469,8 @@ Namespace Global
 
             ' Panel 1 of the main window shows the data source in use and who is logged in.
             CR77LibView.FMDI.stBar.Panels(1).Text = sDSN & " (" & CR77LibLogin.HSIS.UsrNome & ")"
+            ' The main window's timer checks the idle time and the restricted hours every second.
+            CR77LibView.FMDI.Timer1.Interval = 1000
             oAudit.CR_Registra("Entrada no Módulo")
             Return True
         End Function
@@ -783,9 +785,9 @@ Namespace Global
                 d = Date.ParseExact(s.Trim(), {"dd/MM/yyyy", "d/M/yyyy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None)
             End If
             Using f As New frmCalendario
-                f.mcData.SetDate(d)
+                f.mcData.Value = d
                 If f.ShowDialog() = DialogResult.OK Then
-                    Return f.mcData.SelectionStart.Date
+                    Return f.mcData.Value.Date
                 End If
             End Using
             Return Nothing
@@ -796,7 +798,7 @@ Namespace Global
     Public Class frmCalendario
         Inherits Form
 
-        Public WithEvents mcData As MonthCalendar
+        Public WithEvents mcData As DateTimePicker
         Public WithEvents cmdOK As Button
         Public WithEvents cmdCancela As Button
 
@@ -810,9 +812,11 @@ Namespace Global
             Me.ShowInTaskbar = False
             Me.StartPosition = FormStartPosition.CenterScreen
 
-            mcData = New MonthCalendar
+            ' A date box with up/down arrows (the month grid of MonthCalendar does not draw under Mono).
+            mcData = New DateTimePicker
             mcData.Name = "mcData"
-            mcData.MaxSelectionCount = 1
+            mcData.Format = DateTimePickerFormat.Short
+            mcData.ShowUpDown = True
             mcData.Location = New Point(10, 10)
 
             cmdOK = New Button

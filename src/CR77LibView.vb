@@ -71,7 +71,40 @@ Namespace Global
                 Next
             End With
             FMDI.picSelEmp.Visible = True
+
+            ' The company chosen last (kept by cbEmpresa_Click) is chosen again, which starts it.
+            Dim sUltima As String = fUltimaEmpresa()
+            For i As Integer = 0 To itens.Count - 1
+                If sUltima <> "" AndAlso Trim(Left(itens(i), InStr(itens(i), "-") - 1)) = sUltima Then
+                    FMDI.cbEmpresa.ListIndex = i
+                    Exit For
+                End If
+            Next
             Return True
+        End Function
+
+        ''' <summary>
+        ''' The company code that cbEmpresa_Click keeps for the current user under
+        ''' HKCU\SOFTWARE\(vendor folder)\(VERSAO)\UltimaSelecao; "" when there is none.
+        ''' </summary>
+        Private Function fUltimaEmpresa() As String
+            Dim pastas As New List(Of String)
+            Dim sValor As String
+            With CR77Lib.oRegistry
+                .CR_HKEY = CRRegMgr80.crEnumTipoHKEY.CR_HKEY_CURRENT_USER
+                .CR_PermanentKey = "SOFTWARE"
+                .CR_SubKey = ""
+                If Not .CR_ListaChaves("") Then Return ""
+                Do While .CR_GetChave(CShort(pastas.Count)) <> ""
+                    pastas.Add(.CR_GetChave(CShort(pastas.Count)))
+                Loop
+                For Each sPasta As String In pastas
+                    .CR_SubKey = sPasta & "\" & CR77LibLogin.HSIS.VERSAO
+                    sValor = .CR_LeValor("UltimaSelecao", "Empresa")
+                    If sValor <> "" Then Return sValor
+                Next
+            End With
+            Return ""
         End Function
 
         ''' <summary>

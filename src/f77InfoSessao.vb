@@ -146,7 +146,7 @@ Friend Class f77InfoSessao
 		lblVersao.Caption = "Versão: " & CR77Lib.gVersaoLicenca.Replace("777", "800")
 		
 		With CR77LibLogin.HSIS
-			lblUsuario.Caption = "Usuário: " & .UsrNome
+			lblUsuario.Caption = "Usuário: " & .UsrNome & " (nível " & CStr(.UsrNivel) & " - " & .UsrNomeNivel & ")"
 			lblEmpresa.Caption = "Empresa: " & .CodEmpresa & " - " & .NomeEmpresa
 			lblDSN.Caption = "Fonte de dados: " & .BDDSN
 			lblEstacao.Caption = "Estação: " & CStr(.NroEstacao) & " - " & System.Environment.MachineName

@@ -10,10 +10,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartChain_LogsIn_LoadsMainWindow_ListsCompanies_AndExits()
         Using ui As New UiDriver()
-            ui.Responde("frmLogin", UiDriver.Login("ADMIN", "admin"))
-            Dim mdi = Curric.My.MyProject.Forms.MDICurriculo
-            mdi.Show()
-            Application.DoEvents()
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin", empresa:="")
 
             Assert.True(mdi.Visible)
             Assert.Equal("ADMIN", CR77LibLogin.HSIS.UsrNome)
@@ -26,11 +23,10 @@ Public Class StartTests
             Assert.True(mdi.mnuArqOpc(6).Enabled)
 
             ' Arquivo > Sair asks for confirmation; Yes closes the main window.
-            ui.RespostaMensagem = "Yes"
-            mdi.mnuArqOpc(6).PerformClick()
-            Application.DoEvents()
-            Assert.True(ui.Mensagens.Count > 0)
+            Sessao.Encerra(ui, mdi)
+            Assert.Contains("Encerramento", ui.Mensagens)
             Assert.False(mdi.Visible)
+            Assert.True(CInt(Sessao.Valor("SELECT COUNT(*) FROM SIS_AUDITORIA WHERE CodUsuario = 'ADMIN' AND Descricao = 'Saída do Módulo'")) >= 1)
         End Using
     End Sub
 

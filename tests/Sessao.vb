@@ -1,0 +1,69 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' Test helper: starts the main window as the program does (login through the login dialog),
+''' chooses a company, closes it; and runs test SQL on the database.
+''' </summary>
+Friend Module Sessao
+
+    Public Function Inicia(ui As UiDriver, usuario As String, senha As String, Optional empresa As String = "01 - Empresa Teste") As Curric.MDICurriculo
+        EsqueceUltimaEmpresa()
+        ' A new process of the program starts with an unopened session connection.
+        CR77LibLogin.HSIS.BDConexao = New ADODB.Connection
+        ui.Responde("frmLogin", UiDriver.Login(usuario, senha))
+        Dim mdi = Curric.My.MyProject.Forms.MDICurriculo
+        mdi.Show()
+        Application.DoEvents()
+        If empresa <> "" Then
+            mdi.cbEmpresa.SelectedIndex = mdi.cbEmpresa.FindStringExact(empresa)
+            Application.DoEvents()
+        End If
+        Return mdi
+    End Function
+
+    ''' <summary>Arquivo > Sair, answering Yes to the confirmation.</summary>
+    Public Sub Encerra(ui As UiDriver, mdi As Curric.MDICurriculo)
+        ui.RespostaMensagem = "Yes"
+        mdi.mnuArqOpc(6).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Runs Application.DoEvents until the condition holds or the seconds run out.</summary>
+    Public Function Espera(condicao As Func(Of Boolean), Optional segundos As Integer = 10) As Boolean
+        Dim limite = Now.AddSeconds(segundos)
+        Do Until condicao() OrElse Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return condicao()
+    End Function
+
+    ''' <summary>Removes the last company choice the main window keeps in the registry.</summary>
+    Public Sub EsqueceUltimaEmpresa()
+        Using sw = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
+            If sw Is Nothing Then Exit Sub
+            For Each pasta In sw.GetSubKeyNames()
+                sw.DeleteSubKeyTree(pasta & "\777\UltimaSelecao", False)
+            Next
+        End Using
+    End Sub
+
+    Public Sub Executa(sql As String)
+        Using cnx As New Data.Odbc.OdbcConnection("DSN=CURRIC;UID=curric;PWD=curric")
+            cnx.Open()
+            Using cmd As New Data.Odbc.OdbcCommand(sql, cnx)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Function Valor(sql As String) As Object
+        Using cnx As New Data.Odbc.OdbcConnection("DSN=CURRIC;UID=curric;PWD=curric")
+            cnx.Open()
+            Using cmd As New Data.Odbc.OdbcCommand(sql, cnx)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+End Module
