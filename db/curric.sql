@@ -521,6 +521,406 @@ CREATE TABLE SELECAO_RESCISAO (
   PRIMARY KEY (rscIdSelecao, rscCodPessoa)
 );
 
+-- ---------------------------------------------------------------------------------------------
+-- Résumé segments (f77CurriculoNovo and its edit forms; data classes o76CV*, o77CVIdiomasExt,
+-- o77CVOrgaoClasse; both importers). One row per person (CodPessoa) and entry (NroSequencial);
+-- the next NroSequencial is MAX + 1 per person, taken by the program. Long notes are kept in
+-- 250-character slices (Observacao, Observacao1... / Descricao1...), joined back on reading.
+-- Dates written with the text tag are VARCHAR ("yyyy", "mm/yyyy" or "dd/mm/yyyy").
+-- ---------------------------------------------------------------------------------------------
+
+-- School education (Formação Escolar). Situacao 1-4 = andamento; InstitPublicaPrivada 1 pública,
+-- 2 privada; PeriodoMTN 1 manhã, 2 tarde, 3 noite; IdBolsa/IdAjFund 1 = yes; DtValidada 0/1;
+-- SitValidade 0-3. GrupoCursos/CodCurso: CRL_GRUPO_FE / CRL_GRUPO_CURSO_FE.
+CREATE TABLE CRL_FORMACAO_ESCOLAR (
+  CodPessoa            INT          NOT NULL,
+  NroSequencial        SMALLINT     NOT NULL,
+  NomeCurso            VARCHAR(70)  NULL,
+  CodNivelCurso        VARCHAR(10)  NULL,
+  Entidade             VARCHAR(70)  NULL,
+  Cidade               VARCHAR(30)  NULL,
+  Estado               VARCHAR(2)   NULL,
+  Pais                 VARCHAR(20)  NULL,
+  DataInicio           VARCHAR(10)  NULL,
+  DataTermino          VARCHAR(10)  NULL,
+  Situacao             SMALLINT     NULL,
+  Observacao           VARCHAR(255) NULL,
+  GrauInstrucao        VARCHAR(10)  NULL,
+  Enfase               VARCHAR(70)  NULL,
+  Status               SMALLINT     NULL,
+  Andamento            VARCHAR(10)  NULL,
+  GrupoCursos          VARCHAR(10)  NULL,
+  CodCurso             VARCHAR(10)  NULL,
+  DataInterrupcao      VARCHAR(10)  NULL,
+  TipoInstituicao      VARCHAR(10)  NULL,
+  InstitPublicaPrivada SMALLINT     NULL,
+  Periodo              VARCHAR(10)  NULL,
+  PeriodoMTN           SMALLINT     NULL,
+  IdBolsa              SMALLINT     NULL,
+  PercBolsa            DECIMAL(5,2) NULL,
+  IdAjFund             SMALLINT     NULL,
+  PercAjFund           DECIMAL(5,2) NULL,
+  FaseCurso            VARCHAR(10)  NULL,
+  DtValidada           SMALLINT     NULL,
+  SitValidade          SMALLINT     NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Courses (Cursos). Situacao 0 em andamento, 1 concluído, 2 abandonado; modTreiCap 0-3,
+-- tpTreiCap 0-5, codTreiCap: TRCAEXSI; CodInstrutor1..3: TRN_INSTRUTOR.
+CREATE TABLE CRL_CURSO (
+  CodPessoa     INT          NOT NULL,
+  NroSequencial SMALLINT     NOT NULL,
+  DataInicio    VARCHAR(10)  NULL,
+  DataTermino   VARCHAR(10)  NULL,
+  Denominacao   VARCHAR(70)  NULL,
+  CodArea       VARCHAR(10)  NULL,
+  Entidade      VARCHAR(70)  NULL,
+  Cidade        VARCHAR(30)  NULL,
+  Estado        VARCHAR(2)   NULL,
+  Pais          VARCHAR(20)  NULL,
+  CargaHoraria  DECIMAL(7,2) NULL,
+  Situacao      SMALLINT     NULL,
+  Observacao    VARCHAR(250) NULL,
+  Status        SMALLINT     NULL,
+  codTreiCap    VARCHAR(10)  NULL,
+  modTreiCap    SMALLINT     NULL,
+  tpTreiCap     SMALLINT     NULL,
+  Observacao1   VARCHAR(250) NULL,
+  Observacao2   VARCHAR(250) NULL,
+  Observacao3   VARCHAR(250) NULL,
+  CodInstrutor1 VARCHAR(10)  NULL,
+  CodInstrutor2 VARCHAR(10)  NULL,
+  CodInstrutor3 VARCHAR(10)  NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Work experience (Experiências). Status 0 = portal entry pending approval, 1 = entered here.
+CREATE TABLE CRL_EXPERIENCIA (
+  CodPessoa      INT          NOT NULL,
+  NroSequencial  SMALLINT     NOT NULL,
+  CodArea        VARCHAR(10)  NULL,
+  NomeEmpresa    VARCHAR(70)  NULL,
+  NomeCargo      VARCHAR(70)  NULL,
+  Cidade         VARCHAR(30)  NULL,
+  Estado         VARCHAR(2)   NULL,
+  Pais           VARCHAR(20)  NULL,
+  DataAdmissao   DATE         NULL,
+  DataSaida      DATE         NULL,
+  CodMotivoSaida VARCHAR(10)  NULL,
+  Observacao     VARCHAR(250) NULL,
+  Status         SMALLINT     NULL,
+  Observacao1    VARCHAR(250) NULL,
+  Observacao2    VARCHAR(250) NULL,
+  Observacao3    VARCHAR(250) NULL,
+  Observacao4    VARCHAR(250) NULL,
+  Observacao5    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Professional history (Histórico Profissional): the columns of CRL_EXPERIENCIA.
+CREATE TABLE CST_CRL_HIST_PROFISSIONAL (
+  CodPessoa      INT          NOT NULL,
+  NroSequencial  SMALLINT     NOT NULL,
+  CodArea        VARCHAR(10)  NULL,
+  NomeEmpresa    VARCHAR(70)  NULL,
+  NomeCargo      VARCHAR(70)  NULL,
+  Cidade         VARCHAR(30)  NULL,
+  Estado         VARCHAR(2)   NULL,
+  Pais           VARCHAR(20)  NULL,
+  DataAdmissao   DATE         NULL,
+  DataSaida      DATE         NULL,
+  CodMotivoSaida VARCHAR(10)  NULL,
+  Observacao     VARCHAR(250) NULL,
+  Status         SMALLINT     NULL,
+  Observacao1    VARCHAR(250) NULL,
+  Observacao2    VARCHAR(250) NULL,
+  Observacao3    VARCHAR(250) NULL,
+  Observacao4    VARCHAR(250) NULL,
+  Observacao5    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- References (Referências).
+CREATE TABLE CRL_REFERENCIA (
+  CodPessoa      INT          NOT NULL,
+  NroSequencial  SMALLINT     NOT NULL,
+  NomeReferencia VARCHAR(70)  NULL,
+  NomeCargo      VARCHAR(70)  NULL,
+  Empresa        VARCHAR(70)  NULL,
+  Telefone       VARCHAR(30)  NULL,
+  Ramal          VARCHAR(30)  NULL,
+  Observacao     VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Areas of interest (Áreas de Interesse). CodEmpresaCargo + CodCargo: CES_CARGO.
+CREATE TABLE CRL_INTERESSE (
+  CodPessoa       INT          NOT NULL,
+  NroSequencial   SMALLINT     NOT NULL,
+  CodArea         VARCHAR(10)  NULL,
+  CargoInteresse  VARCHAR(70)  NULL,
+  CodEmpresaCargo VARCHAR(10)  NULL,
+  CodCargo        VARCHAR(10)  NULL,
+  Observacao      VARCHAR(255) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Other experience (Outras Experiências).
+CREATE TABLE CRL_OUTRA_EXPERIENCIA (
+  CodPessoa     INT          NOT NULL,
+  NroSequencial SMALLINT     NOT NULL,
+  CodArea       VARCHAR(10)  NULL,
+  Descricao1    VARCHAR(250) NULL,
+  Descricao2    VARCHAR(250) NULL,
+  Descricao3    VARCHAR(250) NULL,
+  Descricao4    VARCHAR(250) NULL,
+  Descricao5    VARCHAR(250) NULL,
+  Descricao6    VARCHAR(250) NULL,
+  Descricao7    VARCHAR(250) NULL,
+  Descricao8    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Specific knowledge (Conhecimentos Específicos). CodTPConhen: TPCONHEN.
+CREATE TABLE CRL_CONHEC_ESPECIF (
+  CodPessoa     INT          NOT NULL,
+  NroSequencial SMALLINT     NOT NULL,
+  CodArea       VARCHAR(10)  NULL,
+  CodTPConhen   VARCHAR(10)  NULL,
+  Descricao1    VARCHAR(250) NULL,
+  Descricao2    VARCHAR(250) NULL,
+  Descricao3    VARCHAR(250) NULL,
+  Descricao4    VARCHAR(250) NULL,
+  Descricao5    VARCHAR(250) NULL,
+  Descricao6    VARCHAR(250) NULL,
+  Descricao7    VARCHAR(250) NULL,
+  Descricao8    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Talks and publications (Divulgações e Palestras).
+CREATE TABLE CST_DIVULGACOES_TEC (
+  CodPessoa     INT          NOT NULL,
+  NroSequencial SMALLINT     NOT NULL,
+  Titulo        VARCHAR(70)  NULL,
+  Status        SMALLINT     NULL,
+  Descricao     VARCHAR(250) NULL,
+  Descricao1    VARCHAR(250) NULL,
+  Descricao2    VARCHAR(250) NULL,
+  Descricao3    VARCHAR(250) NULL,
+  Descricao4    VARCHAR(250) NULL,
+  Descricao5    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Languages (Idiomas). Nivel: NVLIDIOM.
+CREATE TABLE CST_IDIOMAS (
+  CodPessoa     INT         NOT NULL,
+  NroSequencial SMALLINT    NOT NULL,
+  Nivel         VARCHAR(10) NULL,
+  Idioma        VARCHAR(70) NULL,
+  Status        SMALLINT    NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Languages, extended (CST0003). CodIdioma: IDIOMAS; Nivel 1 básico, 2 intermediário,
+-- 3 fluente; Classificacao: CLASSIF.
+CREATE TABLE CRL_IDIOMA (
+  CodPessoa     INT          NOT NULL,
+  NroSequencial SMALLINT     NOT NULL,
+  CodIdioma     VARCHAR(10)  NULL,
+  Nivel         SMALLINT     NULL,
+  Certificacao  VARCHAR(50)  NULL,
+  Pontuacao     INT          NULL,
+  Classificacao VARCHAR(10)  NULL,
+  DTExpiracao   DATE         NULL,
+  Obs1          VARCHAR(250) NULL,
+  Obs2          VARCHAR(250) NULL,
+  Obs3          VARCHAR(250) NULL,
+  Obs4          VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- Professional council registration (Órgãos de Classe, CST0003). CodOrgaoClasse: ORGCLASS;
+-- Transferencia 0/1; Aprovacao 1 aprovado, 2 pendente, 3 retornado.
+CREATE TABLE CRL_ORGAO_CLASSE (
+  CodPessoa      INT          NOT NULL,
+  NroSequencial  SMALLINT     NOT NULL,
+  CodOrgaoClasse VARCHAR(10)  NULL,
+  NomeConselho   VARCHAR(100) NULL,
+  NroRegistro    VARCHAR(20)  NULL,
+  DTEmissao      DATE         NULL,
+  DTValidade     DATE         NULL,
+  Estado         VARCHAR(2)   NULL,
+  Transferencia  SMALLINT     NULL,
+  EstTransfer    VARCHAR(2)   NULL,
+  DTAtualizacao  DATE         NULL,
+  Aprovacao      SMALLINT     NULL,
+  Observacao1    VARCHAR(250) NULL,
+  Observacao2    VARCHAR(250) NULL,
+  Observacao3    VARCHAR(250) NULL,
+  Observacao4    VARCHAR(250) NULL,
+  PRIMARY KEY (CodPessoa, NroSequencial)
+);
+
+-- History of a person's profile factors (CST0049, o76CVPerfilHist). HoraRegistro 'hh:mm:ss';
+-- CodUsuario/CodAvaliador: SIS_USUARIO.Codigo. The insert writes a blank DataRegistro as NULL,
+-- so the key is a unique key (a primary key cannot hold NULL).
+CREATE TABLE CRL_HISTORICO_PESSOA_PERFIL (
+  CodPessoa     INT          NOT NULL,
+  CodGrupoFator VARCHAR(10)  NOT NULL,
+  CodFator      VARCHAR(10)  NOT NULL,
+  OrdemGrau     SMALLINT     NOT NULL,
+  DataRegistro  DATE         NULL,
+  HoraRegistro  VARCHAR(8)   NOT NULL,
+  Observacao1   VARCHAR(250) NULL,
+  Observacao2   VARCHAR(250) NULL,
+  Observacao3   VARCHAR(250) NULL,
+  Observacao4   VARCHAR(250) NULL,
+  CodUsuario    VARCHAR(20)  NULL,
+  CodAvaliador  VARCHAR(20)  NULL,
+  UNIQUE KEY (CodPessoa, CodGrupoFator, CodFator, OrdemGrau, DataRegistro, HoraRegistro)
+);
+
+-- Training instructors of a company (pick list of f77CursoEdita, oModObj.CR_f77GetNomeInstrutor).
+CREATE TABLE TRN_INSTRUTOR (
+  itrCodEmpresa   VARCHAR(10) NOT NULL,
+  itrCodInstrutor VARCHAR(10) NOT NULL,
+  itrNome         VARCHAR(70) NOT NULL,
+  PRIMARY KEY (itrCodEmpresa, itrCodInstrutor)
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Scheduling (CST0049): kinds of appointment per company branch, and a person's appointments
+-- (o76CstTpAgend, o76CstHistAgend).
+-- ---------------------------------------------------------------------------------------------
+-- Status 1 = disabled. Endereco1/2: one 500-character text in two slices. NroMaxAgDia/Hora:
+-- limits per day/hour; AcaoAgMax* 0 = warn and allow, otherwise refuse.
+CREATE TABLE CST_TIPO_AGENDAMENTO (
+  CodEmpresa    VARCHAR(10)  NOT NULL,
+  NroFilial     SMALLINT     NOT NULL,
+  Codigo        VARCHAR(10)  NOT NULL,
+  Denominacao   VARCHAR(70)  NULL,
+  Status        SMALLINT     NULL,
+  Endereco1     VARCHAR(250) NULL,
+  Endereco2     VARCHAR(250) NULL,
+  NroMaxAgDia   SMALLINT     NULL,
+  AcaoAgMaxDia  SMALLINT     NULL,
+  NroMaxAgHora  SMALLINT     NULL,
+  AcaoAgMaxHora SMALLINT     NULL,
+  PRIMARY KEY (CodEmpresa, NroFilial, Codigo)
+);
+
+-- Appointments. HoraRegistro 'hhmm'. The insert writes a blank DataRegistro as NULL, so the key
+-- is a unique key.
+CREATE TABLE CST_HIST_AGENDAMENTO (
+  CodPessoa      INT          NOT NULL,
+  CodEmpresa     VARCHAR(10)  NOT NULL,
+  NroFilial      SMALLINT     NOT NULL,
+  CodAgendamento VARCHAR(10)  NOT NULL,
+  DataRegistro   DATE         NULL,
+  HoraRegistro   VARCHAR(4)   NOT NULL,
+  Observacao1    VARCHAR(250) NULL,
+  Observacao2    VARCHAR(250) NULL,
+  Observacao3    VARCHAR(250) NULL,
+  Observacao4    VARCHAR(250) NULL,
+  CodUsuario     VARCHAR(20)  NULL,
+  UNIQUE KEY (CodPessoa, CodEmpresa, NroFilial, CodAgendamento, DataRegistro, HoraRegistro)
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Catalogs: groups of school courses (o76CVGrpFormEscolar, o76CVGrpCrForEscolar), mapping of
+-- external job codes (o76CVCargoSelecao), and tables of other modules read by pick lists.
+-- ---------------------------------------------------------------------------------------------
+-- Groups of school courses. gcfCodNivel: NIVELCUR. (gcgReserva is spelt so by the code.)
+CREATE TABLE CRL_GRUPO_FE (
+  gcfCodGrupo    VARCHAR(10) NOT NULL PRIMARY KEY,
+  gcfDenominacao VARCHAR(70) NULL,
+  gcgReserva     VARCHAR(50) NULL,
+  gcfCodNivel    VARCHAR(10) NULL
+);
+
+-- School courses of a group (institution, address, contact). cfeInstitPublicaPrivada 1 pública,
+-- 2 privada; cfeGrauInstrucao: GRAUINST.
+CREATE TABLE CRL_GRUPO_CURSO_FE (
+  cfeCodGrupoFE           VARCHAR(10)  NOT NULL,
+  cfeCodCursoFE           VARCHAR(10)  NOT NULL,
+  cfeNomeCurso            VARCHAR(70)  NULL,
+  cfeEnfase               VARCHAR(70)  NULL,
+  cfeGrauInstrucao        VARCHAR(10)  NULL,
+  cfeEntidade             VARCHAR(70)  NULL,
+  cfeEndRua               VARCHAR(70)  NULL,
+  cfeEndNumero            VARCHAR(10)  NULL,
+  cfeEndComplem           VARCHAR(20)  NULL,
+  cfeEndBairro            VARCHAR(50)  NULL,
+  cfeEndCidade            VARCHAR(50)  NULL,
+  cfeEndEstado            VARCHAR(2)   NULL,
+  cfeEndCEP               VARCHAR(10)  NULL,
+  cfeTelefone             VARCHAR(20)  NULL,
+  cfeEmail                VARCHAR(128) NULL,
+  cfePais                 VARCHAR(50)  NULL,
+  cfeInstitPublicaPrivada SMALLINT     NULL,
+  cfeTipoInstituicao      VARCHAR(10)  NULL,
+  cfeObservacao1          VARCHAR(250) NULL,
+  cfeObservacao2          VARCHAR(250) NULL,
+  cfeObservacao3          VARCHAR(250) NULL,
+  cfeObservacao4          VARCHAR(250) NULL,
+  PRIMARY KEY (cfeCodGrupoFE, cfeCodCursoFE)
+);
+
+-- External (web) job code -> internal job CodEmpresa + CodCargo of CES_CARGO (plain SQL).
+CREATE TABLE RES_CARGO_SELECAO (
+  CodCargoSelecao VARCHAR(10) NOT NULL PRIMARY KEY,
+  Denominacao     VARCHAR(70) NULL,
+  CodEmpresa      VARCHAR(10) NULL,
+  CodCargo        VARCHAR(10) NULL
+);
+
+-- Jobs of a company (owned by the jobs module). Habilitado 0 = active. CodCargo may be numeric
+-- text (ordered by its value).
+CREATE TABLE CES_CARGO (
+  CodEmpresa  VARCHAR(10) NOT NULL,
+  CodCargo    VARCHAR(10) NOT NULL,
+  Denominacao VARCHAR(70) NOT NULL,
+  Habilitado  SMALLINT    NOT NULL DEFAULT 0,
+  PRIMARY KEY (CodEmpresa, CodCargo)
+);
+
+-- Physical areas of a company (pick list of the schooling statistics).
+CREATE TABLE CAD_AREA (
+  CodEmpresa  VARCHAR(10) NOT NULL,
+  CodArea     VARCHAR(10) NOT NULL,
+  Denominacao VARCHAR(70) NOT NULL,
+  PRIMARY KEY (CodEmpresa, CodArea)
+);
+
+-- Lotações of each physical area (read only by a report formula: {CAD_AREA_LOTACAO.CodArea}).
+CREATE TABLE CAD_AREA_LOTACAO (
+  CodEmpresa VARCHAR(10) NOT NULL,
+  CodArea    VARCHAR(10) NOT NULL,
+  CodLotacao VARCHAR(20) NOT NULL,
+  PRIMARY KEY (CodEmpresa, CodArea, CodLotacao)
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Selection processes (owned by the recruitment module): pick list of the TXT import, and the
+-- candidates it adds to the chosen process. cnpStatus 0 = entered.
+-- ---------------------------------------------------------------------------------------------
+CREATE TABLE RES_PROC_SELETIVO (
+  pslCodProcSeletivo VARCHAR(10) NOT NULL PRIMARY KEY,
+  pslDenominacao     VARCHAR(70) NOT NULL,
+  pslDataInicio      DATE        NULL,
+  pslCodEmpresa      VARCHAR(10) NOT NULL
+);
+
+CREATE TABLE RES_PROC_CANDIDATO (
+  cnpCodPessoa   INT         NOT NULL,
+  cnpCodProcesso VARCHAR(10) NOT NULL,
+  cnpStatus      INT         NOT NULL DEFAULT 0,
+  PRIMARY KEY (cnpCodPessoa, cnpCodProcesso)
+);
+
 INSERT INTO SIS_USUARIO (Codigo, Nome, Senha, Nivel, NomeNivel, PrivilegioNivel, Situacao)
 VALUES ('ADMIN', 'Administrador', SHA2('admin', 256), 0, 'Administrador', 'SSSS', 0);
 INSERT INTO EMPRESA (CodEmpresa, NomeEmpresa) VALUES ('01', 'Empresa Teste');

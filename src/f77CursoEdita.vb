@@ -625,7 +625,7 @@ L_Erro:
     Protected Overloads Overrides Sub InitializeComponents()
         ObjectIsInitializing = True
         InitializeComponent()
-        cmdPlist = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6CommandButton)(New VBLibrary.VB6CommandButton() {Me.cmdPlist_001, Me.cmdPlist_000})
+        cmdPlist = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6CommandButton)(New VBLibrary.VB6CommandButton() {Me.cmdPlist_001, Me.cmdPlist_000, Me.cmdPlist_002, Me.cmdPlist_003, Me.cmdPlist_004, Me.cmdPlist_005})
         opModTreiCap = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6OptionButton)(New VBLibrary.VB6OptionButton() {Me.opModTreiCap_001, Me.opModTreiCap_000, Me.opModTreiCap_002})
         opTpTreiCap = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6OptionButton)(New VBLibrary.VB6OptionButton() {Me.opTpTreiCap_000, Me.opTpTreiCap_001, Me.opTpTreiCap_002, Me.opTpTreiCap_003, Me.opTpTreiCap_004})
         ObjectIsInitializing = False

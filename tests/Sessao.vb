@@ -48,6 +48,20 @@ Friend Module Sessao
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Opens the session connection the way the program's start does (HSIS.BDConexao, then
+    ''' CRLib80.CR_Conexao), for tests that use data classes without the main window.
+    ''' </summary>
+    Public Sub AbreConexao()
+        If CR77LibLogin.HSIS.BDConexao IsNot Nothing AndAlso CR77LibLogin.HSIS.BDConexao.State <> 0 Then Exit Sub
+        Dim cnx As New ADODB.Connection
+        cnx.Open("DSN=CURRIC;UID=curric;PWD=curric")
+        CR77LibLogin.HSIS.BDConexao = cnx
+        CR77LibLogin.HSIS.BDClasse = 2
+        CRLib80.CR_Conexao.BD = cnx
+        CRLib80.CR_Conexao.Classe = 2
+    End Sub
+
     Public Sub Executa(sql As String)
         Using cnx As New Data.Odbc.OdbcConnection("DSN=CURRIC;UID=curric;PWD=curric")
             cnx.Open()
