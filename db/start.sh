@@ -7,7 +7,7 @@ DB_DIR="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 PORT="${CURRIC_DB_PORT:-3407}"
 DATA="${CURRIC_DB_DATA:-/tmp/curric-mariadb}"
 SOCK="$DATA/mysqld.sock"
-export ODBCINI="$DB_DIR/odbc.ini"
+export ODBCINI="${ODBCINI:-$DB_DIR/odbc.ini}"
 if ! mariadb-admin --socket="$SOCK" -uroot ping >/dev/null 2>&1; then
   if [ ! -d "$DATA/mysql" ]; then
     mkdir -p "$DATA"

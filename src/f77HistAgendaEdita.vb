@@ -243,7 +243,9 @@ L3:
         lblTipoAgendamento.Caption = ""
         lfLoading = True
 
-        If A_CCrl.P_agdModoAbre = 0 Then
+        ' 1 opens for a new appointment (f77HistAgenda's INCLUI), 0 shows the chosen one.
+        If A_CCrl.P_agdModoAbre = 1 Then
+            lfModoEdicao = 1
             sLimpaTela()
             Me.cmdPlst(0).Enabled = True
         Else

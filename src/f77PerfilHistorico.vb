@@ -227,6 +227,8 @@ Trata_Erro:
 
                 If Not CR77Lib.CR_f76ChecaUsrPriv(A_CCrl.CV_sPrivilegioUsuario, CRSegMgr80.crEnumPrivilegios.crPrivGravar, 0) Then
                     CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancelar)
+                Else
+                    Call sSalva()
                 End If
 
 
