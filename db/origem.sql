@@ -1,8 +1,9 @@
 -- Import source database of "Importação > Importa Currículos > Banco Access" (o76CVImporta,
--- reached through the ODBC DSN chosen in f76Login). Not part of the Curric database and not
--- loaded by db/start.sh. Tables and columns as o76CVImporta reads them; the source segment
--- tables share the names of Curric's own segment tables but have other columns. Every table is
--- keyed by the person's CPF (NroCPFPessoa), text as typed in the source.
+-- reached through the ODBC DSN chosen in f76Login: DSN CURRIC_ORIGEM). Not part of the Curric
+-- database: db/start.sh loads it, empty, into database curric_origem. Tables and columns as
+-- o76CVImporta reads them; the source segment tables share the names of Curric's own segment
+-- tables but have other columns. Every table is keyed by the
+-- person's CPF (NroCPFPessoa), text as typed in the source.
 
 -- Personal data: name, address and contacts. One row per CPF; counted to size the run.
 CREATE TABLE CRL_DADOS_PESSOAIS (

@@ -30,5 +30,15 @@ CREATE USER IF NOT EXISTS 'curric'@'127.0.0.1' IDENTIFIED BY 'curric';
 CREATE USER IF NOT EXISTS 'curric'@'localhost' IDENTIFIED BY 'curric';
 GRANT ALL ON curric.* TO 'curric'@'127.0.0.1';
 GRANT ALL ON curric.* TO 'curric'@'localhost';
+DROP DATABASE IF EXISTS curric_origem;
+CREATE DATABASE curric_origem CHARACTER SET utf8mb4;
+GRANT ALL ON curric_origem.* TO 'curric'@'127.0.0.1';
+GRANT ALL ON curric_origem.* TO 'curric'@'localhost';
 SQL
 mariadb --socket="$SOCK" -uroot --default-character-set=utf8mb4 curric < "$DB_DIR/curric.sql"
+# The import's source database (DSN CURRIC_ORIGEM), empty tables.
+mariadb --socket="$SOCK" -uroot --default-character-set=utf8mb4 curric_origem < "$DB_DIR/origem.sql"
+# Lists the DSNs of odbc.ini under HKLM\SOFTWARE\ODBC\ODBC.INI of Mono's registry (one folder per
+# key; f76Login lists them there as Windows keeps them).
+REG="${MONO_REGISTRY_PATH:-/etc/mono/registry}/LocalMachine/software/odbc/odbc.ini"
+for dsn in $(sed -n 's/^\[\(.*\)\]$/\1/p' "$ODBCINI"); do mkdir -p "$REG/$dsn"; done

@@ -208,6 +208,8 @@ Partial Friend Class f77FormacaoEditaNew
                         CR77Lib.oAudit.CR_Registra("Currículo/Formação Escolar/" & If(liModoEdicao = 1, "Inclui/", "Edita/") & "Matr.: " & A_CCrl.CV_colNroMatric & "/Seq.:" & A_CCrl.CV_colNroSeq)
                         liModoEdicao = 0
                         A_CCrl.CV_colRetorno = True
+                        ' Nothing is left unsaved, so closing must not ask (Form_QueryUnload tests Cancela).
+                        CRTBAR1.CR_SetBarra("00022")
                         CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_SAI)
                     End If
                 End With

@@ -190,8 +190,8 @@ Ver_Erro:
 		
 		CRTBAR1.CR_MostraTitulo(HSIS.MostraTituloTBar)
 		CRTBAR1.CR_SetBarra("0000000")
-		' Index 1 is optErro_000 ("Interrompe o processo") because of the array order in
-		' InitializeComponents.
+		' optErro(1) is optErro_001 ("Despreza e continua na próxima ocorrência"): the array
+		' indexes by the number in the control name.
 		optErro(1).Value = True
 		
 		With CRTPES1

@@ -376,6 +376,13 @@ Friend Class f77CurriculoNovo
                 VB6Methods.DoEvents6()
             Loop 
 		End With
+
+        ' The person's filled interview forms, one node per form code and number; the Tag is the number.
+        For Each r As Object() In CR77Lib.CR_fLeRegistros("SELECT DISTINCT einCodFicha, einNroFicha, efhDenominacao FROM CRL_ENTRADM_INDIV LEFT JOIN CRL_ENTRADM_FICHAHDR ON efhCodFicha = einCodFicha WHERE einCodEmpresa = ? AND einCodPessoa = ? ORDER BY einCodFicha, einNroFicha", CR77LibLogin.HSIS.CodEmpresa, CV_colCodPessoa)
+            Node = tvCV.Nodes.Add("EA", 4, "EA" & r(0) & "/" & r(1), r(0) & "/" & r(1) & " - " & CR77Lib.CR_fTexto(r(2)), 0, 0)
+            Node.Tag = r(1)
+            Node.Image = 8
+        Next
 		
         ' Same condition as the header block above. Changing one without the other makes Nodes.Add
         ' fail on a missing parent key.

@@ -86,7 +86,7 @@ Partial Class f77EntrAdmFichaImp
         Me.chkFichaPre.ForeColor = System.Drawing.SystemColors.ControlText
         Me.chkFichaPre.Location = New System.Drawing.Point(12, 10)
         Me.chkFichaPre.Name = "chkFichaPre"
-        Me.chkFichaPre.Size = New System.Drawing.Size(158, 19)
+        Me.chkFichaPre.Size = New System.Drawing.Size(178, 19)
         Me.chkFichaPre.TabIndex = 26
         Me.chkFichaPre.Text = "Emissão com as Respostas"
         Me.chkFichaPre.UseVisualStyleBackColor = False
@@ -97,9 +97,9 @@ Partial Class f77EntrAdmFichaImp
         Me.Label2.BackStyle = VBLibrary.VB6BackStyleConstants.VBTransparent
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.ForeColor = System.Drawing.Color.Blue
-        Me.Label2.Location = New System.Drawing.Point(172, 12)
+        Me.Label2.Location = New System.Drawing.Point(190, 12)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(167, 13)
+        Me.Label2.Size = New System.Drawing.Size(149, 13)
         Me.Label2.TabIndex = 27
         Me.Label2.Text = "(Somente as Preenchidas)"
         '

@@ -357,11 +357,11 @@ Trata_Erro:
         Me.opColab.Name = "opColab"
         Me.opColab.Text = "Colaboradores (data de admissão)"
         Me.opColab.Location = New System.Drawing.Point(10, 18)
-        Me.opColab.Size = New System.Drawing.Size(210, 18)
+        Me.opColab.Size = New System.Drawing.Size(236, 18)
         Me.opCand.Name = "opCand"
         Me.opCand.Text = "Candidatos (data de registro)"
-        Me.opCand.Location = New System.Drawing.Point(224, 18)
-        Me.opCand.Size = New System.Drawing.Size(200, 18)
+        Me.opCand.Location = New System.Drawing.Point(246, 18)
+        Me.opCand.Size = New System.Drawing.Size(192, 18)
         Me.Label2.Text = "Período de"
         Me.Label2.Location = New System.Drawing.Point(10, 46)
         Me.Label2.Size = New System.Drawing.Size(60, 16)

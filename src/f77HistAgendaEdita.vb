@@ -202,7 +202,8 @@ L1:
                 'Volta ao estado inicial
 
                 If lfModoEdicao = 1 Then
-
+                    ' A new entry saved or given up: close without asking to save it.
+                    lfModoEdicao = 0
                     CRTBAR1.CR_ClicaBotao(1)
                 Else
                     lfModoEdicao = 0

@@ -316,12 +316,11 @@ Trata_Erros:
 
     Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
 
-        If CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crTBSair) Then
-            ' When Exit is active and the user answers Yes, this close is cancelled and the
-            ' toolbar's Exit path runs instead.
+        ' Asks only while a change is unsaved (Salvar enabled; Sair always is); Yes saves it.
+        If CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crTBSALVAR) Then
             If CR77Lib.oErr.CR_Msg(1, 36, "Saída") = 6 Then
                 Cancel = True
-                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSair)
+                CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSALVAR)
             End If
         End If
 

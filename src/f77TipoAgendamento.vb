@@ -169,6 +169,8 @@ ErrorHandler:
 				End If
 				sLimpaEdicao()
 				liModoEdicao = 1
+				' The edit frame lies over the grid and shows only while a type is edited.
+				frEdicao.Visible = True
 				frEdicao.Enabled = True
 				frEdicao.Caption = "Inclusão"
 				txTipo.Enabled = True
@@ -200,6 +202,7 @@ ErrorHandler:
 						chkSuspensao.Value = If(.Status = 1, 1, 0)
 						lfLoading = False
 						liModoEdicao = 0
+						frEdicao.Visible = True
 						frEdicao.Enabled = True
 						frEdicao.Caption = "Alteração"
 						txTipo.Enabled = False
@@ -278,6 +281,7 @@ ErrorHandler:
 				sLimpaEdicao()
 				liModoEdicao = 0
 				frEdicao.Enabled = False
+				frEdicao.Visible = False
 				frEdicao.Caption = "<>"
 				grTipo.Enabled = True
 				sMostraGrid()

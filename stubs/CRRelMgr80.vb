@@ -59,7 +59,9 @@ Namespace CRRelMgr80
         End Sub
 
         Public Sub LogOnServer(dsn As String, usuario As String, senha As String)
+            ' One logon per report or subreport: a later logon for the same one replaces it.
             Dim alvo As String = If(String.IsNullOrEmpty(SubreportToChange), "(principal)", SubreportToChange)
+            mLogons.RemoveAll(Function(l) l.StartsWith(alvo & ": "))
             mLogons.Add(alvo & ": DSN=" & dsn & "; usuário=" & usuario)
         End Sub
 
@@ -142,6 +144,7 @@ Namespace CRRelMgr80
             tx.Text = texto
             frm.Controls.Add(tx)
             frm.Show()
+            tx.Select(0, 0)
         End Sub
 
     End Class

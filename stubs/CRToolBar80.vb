@@ -168,9 +168,12 @@ Namespace CRToolBar80
             Return mStatus(botao) = 1
         End Function
 
-        ''' <summary>Clicks the button in code: raises Clicado with its key when it is enabled.</summary>
+        ''' <summary>
+        ''' Clicks the button in code: raises Clicado with its key whatever its state (the forms ask
+        ''' CR_BotaoAtivo first where the state matters).
+        ''' </summary>
         Public Sub CR_ClicaBotao(ByVal botao As Integer)
-            If Not CR_BotaoAtivo(botao) Then Exit Sub
+            If botao < 1 OrElse botao > NBOTOES OrElse botao = 2 Then Exit Sub
             Dim b As New VBLibrary.VB6Button()
             b.Key = mKeys(botao)
             b.Caption = mCaptions(botao)
