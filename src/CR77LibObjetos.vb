@@ -324,33 +324,10 @@ Namespace Global
         '------------------------------------------------------------------------------
         ' Acesso ao banco da sessao
         '------------------------------------------------------------------------------
-        Private Function fNovoComando(ByVal pSQL As String, ByVal pValores() As Object) As OdbcCommand
-            Dim cnx As ADODB.Connection = CR77LibLogin.HSIS.BDConexao
-            If cnx Is Nothing OrElse cnx.OdbcConnection Is Nothing Then
-                Throw New InvalidOperationException("A conexão com o banco de dados não está aberta.")
-            End If
-            Dim cmd As New OdbcCommand(pSQL, cnx.OdbcConnection)
-            Dim i As Integer
-            For i = 0 To pValores.Length - 1
-                cmd.Parameters.AddWithValue("p" & i, If(pValores(i) Is Nothing, DBNull.Value, pValores(i)))
-            Next
-            Return cmd
-        End Function
-
-        ''' <summary>Rows of a query; Nothing when it fails.</summary>
+        ''' <summary>Rows of a query (CR77Lib.CR_fLeRegistros); Nothing when it fails.</summary>
         Private Function fLeRegistros(ByVal pSQL As String, ByVal ParamArray pValores() As Object) As List(Of Object())
             Try
-                Dim lista As New List(Of Object())
-                Using cmd As OdbcCommand = fNovoComando(pSQL, pValores)
-                    Using rd As OdbcDataReader = cmd.ExecuteReader()
-                        While rd.Read()
-                            Dim linha(rd.FieldCount - 1) As Object
-                            rd.GetValues(linha)
-                            lista.Add(linha)
-                        End While
-                    End Using
-                End Using
-                Return lista
+                Return CR77Lib.CR_fLeRegistros(pSQL, pValores)
             Catch ex As Exception
                 Return Nothing
             End Try
@@ -366,16 +343,11 @@ Namespace Global
         End Function
 
         Private Function fExecutaSQL(ByVal pSQL As String, ByVal ParamArray pValores() As Object) As Integer
-            Using cmd As OdbcCommand = fNovoComando(pSQL, pValores)
-                Return cmd.ExecuteNonQuery()
-            End Using
+            Return CR77Lib.CR_fExecutaSQL(pSQL, pValores)
         End Function
 
         Private Shared Function fTexto(ByVal pValor As Object) As String
-            If pValor Is Nothing OrElse IsDBNull(pValor) Then
-                Return ""
-            End If
-            Return CStr(pValor)
+            Return CR77Lib.CR_fTexto(pValor)
         End Function
 
         Private Shared Function fNulo(ByVal pTexto As String) As Object
