@@ -236,7 +236,7 @@ Module A_CCrl
                Case "ENTRADMCAD"
                   If bCriou = 0 Then
                      If Not CR_f76ChecaUsrPriv(CV_Rec(iX).Privilegio, crEnumPrivilegios.crModifica, 1) Then
-                        FMDI.mnuCadOpc_002.Enabled = False
+                        FMDI.mnuCadOpc_003.Enabled = False
                         bCriouEntr = 1
                      Else
                         bCriouEntr = 0
@@ -364,7 +364,7 @@ Module A_CCrl
                   If bCriou = 0 Then
                      If Not CR_f76ChecaUsrPriv(CV_sPrivilegioMapCargos, crEnumPrivilegios.crModifica, 1) Then
 
-                        FMDI.mnuImprOpc_000.Enabled = False
+                        FMDI.mnuImporOpc_000.Enabled = False
 
                      Else
                         Exit Select
@@ -375,7 +375,7 @@ Module A_CCrl
                Case "IMPORTA"
                   If bCriou = 0 Then
                      If Not CR_f76ChecaUsrPriv(CV_Rec(iX).Privilegio, crEnumPrivilegios.crExecuta, 1) Then
-                        FMDI.mnuImprOpc_002.Enabled = False
+                        FMDI.mnuImporOpc_002.Enabled = False
                         CType(FMDI, VB6Form).Controls6("Toolbar").Buttons("IMPORTA").Enabled = False
                      End If
                   End If

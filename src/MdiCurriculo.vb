@@ -15,6 +15,7 @@ Partial Class MDICurriculo
         mnuArqOpc(2).Enabled = pModo
         mnuArqOpc(3).Enabled = pModo
         mnuArqOpc(5).Enabled = pModo
+        mnuCadastros.Enabled = pModo
         mnuCurric.Enabled = pModo
         mnuImpressao.Enabled = pModo
         mnuImporta.Enabled = pModo

@@ -110,6 +110,7 @@ Ver_Erro:
 		End With
 		
 Fim_Exec: 
+		oProgresso.CR_Termina()
 		cmdImporta.Enabled = True
 		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 		Exit Sub

@@ -76,9 +76,9 @@ Partial Friend Class f77ImportacaoTXT
             .Filter = "*.TXT | *.TXT"
             .InitDir = HSIS.DiretorioTemp
             .Action = 1
-            ' The folder is the full path with the file title cut off, e.g. "C:\Temp\a.txt" and
-            ' "a.txt" give "C:\TEMP\".
-            TxtDir.Text = UCase(Mid(.FileName, 1, InStr(.FileName, .FileTitle) - 1))
+            ' The folder is the full path with the file title cut off, as chosen, e.g. "C:\Temp\a.txt"
+            ' and "a.txt" give "C:\Temp\".
+            TxtDir.Text = Mid(.FileName, 1, InStr(.FileName, .FileTitle) - 1)
         End With
 L0:
         Exit Sub
@@ -210,6 +210,7 @@ L1:
         End With
 
 TrataSaida:
+        oProgresso.CR_Termina()
         cmdImporta.Enabled = True
         MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub

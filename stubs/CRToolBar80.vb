@@ -177,12 +177,6 @@ Namespace CRToolBar80
             Dim b As New VBLibrary.VB6Button()
             b.Key = mKeys(botao)
             b.Caption = mCaptions(botao)
-            ' A save is done once: the button goes disabled until the form marks a change again
-            ' (CR_SetBarra/CR_SetBotao), so closing right after a save asks nothing.
-            If b.Key = "SALVA" Then
-                mStatus(botao) = 2
-                Atualiza()
-            End If
             RaiseEvent Clicado(b)
         End Sub
 

@@ -123,7 +123,7 @@ Public Class CadastrosTests
     End Sub
 
     <Fact>
-    Public Sub Group_RequiredName_AndANonNumericCode_AreRefused()
+    Public Sub Group_RequiredName_AndANonNumericCode_AreRefused_ThenTheCorrectedGroupSaves()
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
             Try
@@ -139,6 +139,11 @@ Public Class CadastrosTests
                 Botao(f.CRTBAR1, 6)
                 Assert.Equal({"Crítica", "Crítica"}, ui.Mensagens)
                 Assert.Equal(0, Conta("CRL_GRUPO_FE WHERE gcfCodGrupo IN ('9062', 'T6X')"))
+                ' A refused save leaves Salvar usable: the corrected code is saved.
+                Assert.True(f.CRTBAR1.CR_BotaoAtivo(6))
+                f.txCodigo.Text = "9062"
+                Botao(f.CRTBAR1, 6)
+                Assert.Equal(1, Conta("CRL_GRUPO_FE WHERE gcfCodGrupo = '9062'"))
                 Botao(f.CRTBAR1, 7)
             Finally
                 Fecha(ui, mdi)

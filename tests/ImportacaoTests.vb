@@ -143,16 +143,31 @@ Public Class ImportacaoTests
         Return dir
     End Function
 
-    ''' <summary>Importação > Importa Currículos > Arquivo Texto with the folder, person type T9 and branch 1; Importa.</summary>
+    ''' <summary>
+    ''' Importação > Importa Currículos > Arquivo Texto with person type T9 and branch 1; the folder
+    ''' picked with "..." (CRL_DADOS_PESSOAIS.TXT chosen in the file dialog); Importa.
+    ''' </summary>
     Private Shared Function ImportaTxt(ui As UiDriver, mdi As Curric.MDICurriculo, dir As String) As Curric.f77ImportacaoTXT
         mdi.mnuImporOpcC(1).PerformClick()
         Dim f = Curric.My.MyProject.Forms.f77ImportacaoTXT
         f.cbTipoPessoa.SelectedIndex = f.cbTipoPessoa.FindString("T9-")
         Escolhe(f, "cboFilial", "1 - ")
-        f.TxtDir.Text = dir
+        ui.Responde("Selecione Diretório Origem", Sub(d)
+                                                      Dim nome = d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                      nome.Text = dir & "CRL_DADOS_PESSOAIS.TXT"
+                                                      Dim abre = d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open")
+                                                      d.BeginInvoke(New MethodInvoker(AddressOf abre.PerformClick))
+                                                  End Sub)
+        f.CmdBusca.PerformClick()
+        Assert.Equal(dir, f.TxtDir.Text)
         f.cmdImporta.PerformClick()
         Application.DoEvents()
         Return f
+    End Function
+
+    ''' <summary>True once no progress window ("Processando") is left on screen.</summary>
+    Private Shared Function SemProgresso() As Boolean
+        Return Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Name = "frmProgresso" AndAlso x.Visible)
     End Function
 
     ' ---- jobs -------------------------------------------------------------------------------
@@ -225,6 +240,7 @@ Public Class ImportacaoTests
             f.cmdImporta.PerformClick()
             Assert.True(Sessao.Espera(Function() resumos.Count > 0))
             Assert.Contains("*** Concluído com sucesso!", resumos(0))
+            Assert.True(Sessao.Espera(AddressOf SemProgresso))
 
             Dim ana = CodPessoa("90000000191"), bruno = CodPessoa("90000000272")
             Assert.Equal("Ana Origem", Valor("SELECT pesNomeExtenso FROM PESSOA_PESS WHERE pesCodPessoa = " & ana))
@@ -255,6 +271,7 @@ Public Class ImportacaoTests
             Dim f = ImportaTxt(ui, mdi, dir)
             Assert.True(Sessao.Espera(Function() resumos.Count > 0))
             Assert.Contains("*** Concluído com sucesso!", resumos(0))
+            Assert.True(Sessao.Espera(AddressOf SemProgresso))
 
             Dim carla = CodPessoa("90000000353"), diego = CodPessoa("90000000434")
             Assert.Equal("Carla Texto", Valor("SELECT pesNomeExtenso FROM PESSOA_PESS WHERE pesCodPessoa = " & carla))

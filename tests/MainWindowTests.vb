@@ -45,8 +45,9 @@ Public Class MainWindowTests
         For Each r In {"CADASTRO", "CURSFORESC", "ACSAGENDAM", "ENTRADMCAD", "ENTATIPQST", "ENTAGRPQST", "ENTACADQST", "ENTAMONTFI", "MANUT", "IMPRIME", "RELAT", "ESTATESC", "ENTRADM", "IMPORT", "MAPCARGO", "IMPORTA"}
             Sessao.Executa("INSERT INTO SIS_RECURSO (NroModulo, CodRecurso) VALUES (10, '" & r & "')")
         Next
-        ' Résumé maintenance denied, statistics not executable; everything else from the level.
-        Sessao.Executa("INSERT INTO SIS_USUARIO_RECURSO (CodUsuario, NroModulo, CodRecurso, Privilegio) VALUES ('RESTRITO', 10, 'MANUT', 'SNNN'), ('RESTRITO', 10, 'ESTATESC', 'NNNN')")
+        ' Résumé maintenance and the job-code mapping denied, statistics not executable; everything
+        ' else from the level.
+        Sessao.Executa("INSERT INTO SIS_USUARIO_RECURSO (CodUsuario, NroModulo, CodRecurso, Privilegio) VALUES ('RESTRITO', 10, 'MANUT', 'SNNN'), ('RESTRITO', 10, 'ESTATESC', 'NNNN'), ('RESTRITO', 10, 'MAPCARGO', 'SNNN')")
         Try
             Using ui As New UiDriver()
                 Dim mdi = Sessao.Inicia(ui, "RESTRITO", "r1")
@@ -56,6 +57,8 @@ Public Class MainWindowTests
                 Assert.False(mdi.mnuImprOpc_001.Enabled)
                 Assert.True(mdi.mnuImprOpc_000.Enabled)
                 Assert.True(mdi.mnuImporta.Enabled)
+                Assert.False(mdi.mnuImporOpc_000.Enabled)
+                Assert.True(mdi.mnuImporOpc_002.Enabled)
                 Sessao.Encerra(ui, mdi)
             End Using
         Finally
@@ -105,6 +108,7 @@ Public Class MainWindowTests
             mdi.mnuArqOpc(3).PerformClick()
             Assert.Equal("BLOQUEADO", mdi.stBar.Panels(3).Text)
             Assert.False(mdi.mnuCurric.Enabled)
+            Assert.False(mdi.mnuCadastros.Enabled)
 
             ui.RespostaMensagem = "OK"
             mdi.mnuArqOpc(6).PerformClick()
@@ -119,6 +123,7 @@ Public Class MainWindowTests
             mdi.mnuArqOpc(3).PerformClick()
             Assert.Equal("ATIVO", mdi.stBar.Panels(3).Text)
             Assert.True(mdi.mnuCurric.Enabled)
+            Assert.True(mdi.mnuCadastros.Enabled)
             Sessao.Encerra(ui, mdi)
         End Using
     End Sub

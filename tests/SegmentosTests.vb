@@ -463,12 +463,15 @@ Public Class SegmentosTests
             Assert.Equal({"Crítica", "Crítica"}, ui.Mensagens.Take(2))
             Assert.Equal(0, Conta("CRL_CURSO", 9012))
 
-            ' Both given: saved, and the form closes itself without asking anything more.
+            ' Both given: saved (Salvar stayed usable after the refusals), and the form closes itself;
+            ' its close asks once whether to save, and No closes it.
+            Assert.True(ed.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.TBB_SALVA))
             ed.txArea.Text = "T90"
             ed.txCargaHoraria.Text = "10"
+            ui.RespostaMensagem = "No"
             ed.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_SALVA)
             Application.DoEvents()
-            Assert.Equal({"Crítica", "Crítica"}, ui.Mensagens)
+            Assert.Equal({"Crítica", "Crítica", "Aviso"}, ui.Mensagens)
             Assert.Equal("Excel", Sessao.Valor("SELECT Denominacao FROM CRL_CURSO WHERE CodPessoa = 9012 AND NroSequencial = 1"))
             Assert.False(ed.Visible)
 

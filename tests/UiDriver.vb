@@ -21,7 +21,10 @@ Friend NotInheritable Class UiDriver
         Relogio.Start()
     End Sub
 
-    ''' <summary>Runs acao on the form named nome when it shows, and again each second it stays open.</summary>
+    ''' <summary>
+    ''' Runs acao on the form named nome (or, for a form with no name such as a file dialog, titled
+    ''' nome) when it shows, and again each second it stays open.
+    ''' </summary>
     Public Sub Responde(nome As String, acao As Action(Of Form))
         Acoes(nome) = acao
     End Sub
@@ -58,10 +61,11 @@ Friend NotInheritable Class UiDriver
         Next
         If caixas.Count > 0 Then Exit Sub
         For Each f In abertos
-            If Not Acoes.ContainsKey(f.Name) Then Continue For
+            Dim chave = If(f.Name = "", f.Text, f.Name)
+            If Not Acoes.ContainsKey(chave) Then Continue For
             If UltimaAcao.ContainsKey(f) AndAlso (Now - UltimaAcao(f)).TotalSeconds < 1 Then Continue For
             UltimaAcao(f) = Now
-            Acoes(f.Name)(f)
+            Acoes(chave)(f)
         Next
     End Sub
 
