@@ -64,6 +64,7 @@ Namespace CRToolBar80
         Private mMostraTitulo As Boolean = True
         Private mAlign As VBLibrary.VBRUN.AlignConstants
         Private mAutoRedraw As Boolean
+        Private mSalvaDefinido As Boolean   ' the form set Salvar (the bar or the button) during its click
 
         Public Sub New()
             mBarra = New ToolStrip()
@@ -152,6 +153,7 @@ Namespace CRToolBar80
                     Case Else : mStatus(p + 2) = 0
                 End Select
             Next
+            mSalvaDefinido = True
             Atualiza()
         End Sub
 
@@ -159,6 +161,7 @@ Namespace CRToolBar80
         Public Sub CR_SetBotao(ByVal botao As Integer, ByVal status As Integer)
             If botao < 1 OrElse botao > NBOTOES OrElse botao = 2 Then Exit Sub
             mStatus(botao) = If(status = 1 OrElse status = 2, status, 0)
+            If botao = 6 Then mSalvaDefinido = True
             Atualiza()
         End Sub
 
@@ -170,14 +173,29 @@ Namespace CRToolBar80
 
         ''' <summary>
         ''' Clicks the button in code: raises Clicado with its key whatever its state (the forms ask
-        ''' CR_BotaoAtivo first where the state matters).
+        ''' CR_BotaoAtivo first where the state matters). Salvar is not active while its own click
+        ''' runs, and gets its state back afterwards unless the form set it during the click.
         ''' </summary>
         Public Sub CR_ClicaBotao(ByVal botao As Integer)
             If botao < 1 OrElse botao > NBOTOES OrElse botao = 2 Then Exit Sub
             Dim b As New VBLibrary.VB6Button()
             b.Key = mKeys(botao)
             b.Caption = mCaptions(botao)
-            RaiseEvent Clicado(b)
+            If botao <> 6 Then
+                RaiseEvent Clicado(b)
+                Exit Sub
+            End If
+            Dim antes As Integer = mStatus(6)
+            Dim definido As Boolean = mSalvaDefinido
+            mSalvaDefinido = False
+            If antes = 1 Then mStatus(6) = 2
+            Try
+                RaiseEvent Clicado(b)
+            Finally
+                If Not mSalvaDefinido Then mStatus(6) = antes
+                mSalvaDefinido = mSalvaDefinido OrElse definido
+                If Not IsDisposed Then Atualiza()
+            End Try
         End Sub
 
         ''' <summary>Shows the captions under the pictures (True) or the pictures only.</summary>

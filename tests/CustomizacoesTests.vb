@@ -247,10 +247,9 @@ Public Class CustomizacoesTests
                 Assert.Equal("F1", ed.txCdFator.Text)
                 Assert.Equal("2", ed.txGrau.Text)
                 ed.txObservacao.Text = "Avaliado na entrevista"
-                ' The form closes itself after the save; its close asks once, and No closes it.
-                ui.RespostaMensagem = "No"
+                ' The form closes itself after the save, with no question.
                 Salva(ed.CRTBAR1)
-                Assert.Equal({"Aviso"}, ui.Mensagens)
+                Assert.Empty(ui.Mensagens)
                 Assert.False(ed.Visible)
                 Assert.Equal("G91|F1|2", Sessao.Valor("SELECT CONCAT_WS('|', CodGrupoFator, CodFator, OrdemGrau) FROM CRL_PESSOA_PERFIL WHERE CodPessoa = 9105"))
                 Assert.Equal("2|Avaliado na entrevista|ADMIN", Sessao.Valor("SELECT CONCAT_WS('|', OrdemGrau, Observacao1, CodUsuario) FROM CRL_HISTORICO_PESSOA_PERFIL WHERE CodPessoa = 9105"))

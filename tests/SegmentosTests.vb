@@ -463,15 +463,14 @@ Public Class SegmentosTests
             Assert.Equal({"Crítica", "Crítica"}, ui.Mensagens.Take(2))
             Assert.Equal(0, Conta("CRL_CURSO", 9012))
 
-            ' Both given: saved (Salvar stayed usable after the refusals), and the form closes itself;
-            ' its close asks once whether to save, and No closes it.
+            ' Both given: saved (Salvar stayed usable after the refusals), and the form closes itself
+            ' with no question.
             Assert.True(ed.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.TBB_SALVA))
             ed.txArea.Text = "T90"
             ed.txCargaHoraria.Text = "10"
-            ui.RespostaMensagem = "No"
             ed.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_SALVA)
             Application.DoEvents()
-            Assert.Equal({"Crítica", "Crítica", "Aviso"}, ui.Mensagens)
+            Assert.Equal({"Crítica", "Crítica"}, ui.Mensagens)
             Assert.Equal("Excel", Sessao.Valor("SELECT Denominacao FROM CRL_CURSO WHERE CodPessoa = 9012 AND NroSequencial = 1"))
             Assert.False(ed.Visible)
 
@@ -552,6 +551,51 @@ Public Class SegmentosTests
             Limpa("CRL_REFERENCIA", 9014)
             Limpa("CRL_REFERENCIA", 9015)
             Assert.Empty(ui.Mensagens)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResumeWindow_EditorClosedWithYes_IsSavedAndUnloaded_AndTheNextEditorOpens()
+        For Each t In {"MATRICULA_EXTERNA WHERE mteCodPessoa", "PESSOA_PESS WHERE pesCodPessoa", "PESSOA_FUNC WHERE pfuCodPessoa", "CRL_REFERENCIA WHERE CodPessoa"}
+            Sessao.Executa("DELETE FROM " & t & " = 9016")
+        Next
+        Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (9016, 'Ana Souza')")
+        Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', 9016, 9016, 'Ana Souza', '1')")
+        Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (9016, NULL, '2026-03-10')")
+        Dim clique = Sub(f As Object, metodo As String, args() As Object) f.GetType().GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, args)
+        Using ui As New UiDriver()
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            mdi.mnuCurOpc(0).PerformClick()
+            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
+            UiDriver.Campo(cv, "txtMatricula").Text = "9016"
+            clique(cv.CRMATR1, "ProcuraDigitada", Nothing)
+            clique(cv, "tvCV_NodeClick", {cv.tvCV.Nodes("RE")})
+
+            ' Referências > Incluir opens the editor modally; a reference is typed, then Sair, and
+            ' Yes to "save?" saves it and unloads the editor.
+            Dim editores As New List(Of Curric.f77ReferenciaEdita)
+            Dim sair = True
+            ui.Responde("f77ReferenciaEdita", Sub(x)
+                                                  Dim ed = CType(x, Curric.f77ReferenciaEdita)
+                                                  If editores.Contains(ed) Then Exit Sub
+                                                  editores.Add(ed)
+                                                  ed.txEmpresa.Text = If(sair, "Beta SA", "Gama Ltda")
+                                                  ed.txPessoa.Text = If(sair, "Maria Costa", "Joao Lima")
+                                                  ed.BeginInvoke(New MethodInvoker(Sub() ed.CRTBAR1.CR_ClicaBotao(If(sair, 1, 6))))
+                                              End Sub)
+            cv.CRTBAR1.CR_ClicaBotao(3)
+            Assert.Equal({"Aviso"}, ui.Mensagens)
+            Assert.True(editores.Single().IsDisposed)
+            Assert.Equal("Beta SA|Maria Costa", Sessao.Valor("SELECT CONCAT_WS('|', Empresa, NomeReferencia) FROM CRL_REFERENCIA WHERE CodPessoa = 9016 AND NroSequencial = 1"))
+
+            ' The résumé window opens the next editor, whose Salvar saves and closes it with no question.
+            sair = False
+            cv.CRTBAR1.CR_ClicaBotao(3)
+            Assert.Equal(2, editores.Count)
+            Assert.Equal({"Aviso"}, ui.Mensagens)
+            Assert.Equal("2-Joao Lima", cv.tvCV.Nodes("RE2").Text)
+            cv.Close()
+            Sessao.Encerra(ui, mdi)
         End Using
     End Sub
 

@@ -1,7 +1,8 @@
 ' Stand-in for the VB6 migration runtime VBLibrary: VB6Form and VB6MdiForm, the base classes of the
 ' program's forms, on WinForms. They keep the VB6 form model the migrated code relies on:
 ' InitializeComponents/ObjectIsInitializing, control-array Click handlers joined by name,
-' Show(modal, owner), QueryUnload/Unload raised once per close (a non-zero Cancel stops it),
+' Show(modal, owner), QueryUnload/Unload raised once per close (a non-zero Cancel stops it; an
+' Unload6 from inside them unloads the form there),
 ' geometry in twips (15 per pixel), MousePointer, Caption, BorderStyle and friends.
 
 Imports System.Reflection
@@ -24,6 +25,7 @@ Namespace VBLibrary
         Private mUnloading As Boolean   ' closing because of Unload6 (UnloadMode vbFormCode)
         Private mQueryDone As Boolean   ' QueryUnload already passed for the close under way
         Private mUnloaded As Boolean    ' QueryUnload and Unload ran and did not cancel
+        Private mClosing As Boolean     ' a close is raising QueryUnload/Unload
 
         ' UnloadMode: 0 control menu / close box, 1 code (Unload6), 2 Windows session, 3 task
         ' manager, 4 the MDI form is closing, 5 the owner is closing.
@@ -250,6 +252,12 @@ Namespace VBLibrary
         ' Unload6: QueryUnload and Unload (either may cancel), then the form is closed and freed.
         Friend Sub UnloadByCode()
             If IsDisposed Then Return
+            If mClosing Then
+                ' Unload6 from the form's own QueryUnload/Unload: unloaded here, as VB6 does, and the
+                ' close under way then goes on whatever its QueryUnload set.
+                If Not RaiseQueryUnload(1) Then RaiseUnload()
+                Return
+            End If
             If mInLoad AndAlso IsHandleCreated Then
                 ' Unload from the form's own Load: done once Load has returned.
                 BeginInvoke(New MethodInvoker(AddressOf UnloadByCode))
@@ -316,11 +324,16 @@ Namespace VBLibrary
         Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
             MyBase.OnFormClosing(e)
             If e.Cancel OrElse mUnloaded Then Return
-            If Not mQueryDone AndAlso RaiseQueryUnload(UnloadModeFor(e.CloseReason)) Then
-                e.Cancel = True
-                Return
-            End If
-            If RaiseUnload() Then e.Cancel = True
+            mClosing = True
+            Try
+                If Not mQueryDone AndAlso RaiseQueryUnload(UnloadModeFor(e.CloseReason)) Then
+                    If Not mUnloaded Then e.Cancel = True
+                    Return
+                End If
+                If Not mUnloaded AndAlso RaiseUnload() Then e.Cancel = True
+            Finally
+                mClosing = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
