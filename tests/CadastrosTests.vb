@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The Cadastros menu: school-course groups (f77GrpFE), the courses of a group (f77GrpCursosFE,
 ''' from the group's button), the group print (f77GruposFEImprime) and the scheduling types of
@@ -26,7 +24,7 @@ Public Class CadastrosTests
 
     ''' <summary>Runs a private event handler of a form, as the control's event would.</summary>
     Private Shared Sub Dispara(f As Object, handler As String)
-        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        UiDriver.Clique(f, handler)
         Application.DoEvents()
     End Sub
 

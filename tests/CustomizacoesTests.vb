@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The résumé segments of issue 5, each through its edit form or data class as f77CurriculoNovo
 ''' joins them, with the customer each needs (HSIS.CustomID): school education (CST0003 situação),
@@ -19,7 +17,7 @@ Public Class CustomizacoesTests
 
     ''' <summary>Runs a private event handler of a form, as the control's event would.</summary>
     Private Shared Sub Dispara(f As Form, handler As String)
-        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        UiDriver.Clique(f, handler)
         Application.DoEvents()
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The admission interview, through its menus (Cadastros/Relatórios > Entrevista de Admissão) and
 ''' the EA node of the résumé window: question type, group and question added; a form built with
@@ -45,11 +43,6 @@ Public Class EntrevistaTests
 
     Private Shared Sub Resposta(cod As Integer, questao As Integer, coluna As Integer, texto As String)
         Sessao.Executa("INSERT INTO CRL_ENTRADM_INDIV (einCodEmpresa, einCodPessoa, einCodFicha, einNroFicha, einCodQuestao, einColunaResposta, einTextoResposta1) VALUES ('01', " & cod & ", 'T7F', 1, " & questao & ", " & coluna & ", " & If(texto Is Nothing, "NULL", "'" & texto & "'") & ")")
-    End Sub
-
-    ''' <summary>Runs a form's handler of a grid or tree click, as the user's click does.</summary>
-    Private Shared Sub Clique(f As Object, metodo As String, ParamArray args() As Object)
-        f.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, args)
     End Sub
 
     ''' <summary>Answers the pick list: searches for the text and confirms the first row.</summary>
@@ -146,9 +139,9 @@ Public Class EntrevistaTests
             mdi.mnuCurOpc(2).PerformClick()
             Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
             UiDriver.Campo(cv, "txtMatricula").Text = "9771"
-            Clique(cv.CRMATR1, "ProcuraDigitada")
+            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
             Assert.Equal(9771, Curric.A_CCrl.CV_colCodPessoa)
-            Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("EA"))
+            UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("EA"))
             Assert.True(cv.CRTBAR1.CR_BotaoAtivo(4))
 
             ' Alterar opens the person's interview forms; a new one is answered there and saved.
@@ -160,10 +153,10 @@ Public Class EntrevistaTests
                                                     fi.CRTBAR1.CR_ClicaBotao(3)
                                                     fi.cbFicha.ListIndex = fi.cbFicha.FindStringExact("T7F - T7 Ficha")
                                                     fi.Grid2.Row = 1
-                                                    Clique(fi, "Grid2_Click")
+                                                    UiDriver.Clique(fi, "Grid2_Click")
                                                     fi.cbColuna.ListIndex = 2
                                                     fi.Grid2.Row = 2
-                                                    Clique(fi, "Grid2_Click")
+                                                    UiDriver.Clique(fi, "Grid2_Click")
                                                     fi.txResposta.Text = "Boa comunicação"
                                                     fi.CRTBAR1.CR_ClicaBotao(6)
                                                     fi.CRTBAR1.CR_ClicaBotao(1)
@@ -181,7 +174,7 @@ Public Class EntrevistaTests
                                                     If lidas.Count > 0 Then Exit Sub
                                                     Dim fi = CType(x, Curric.f77EntrAdmFichaIndiv)
                                                     fi.Grid1.Row = 1
-                                                    Clique(fi, "Grid1_Click")
+                                                    UiDriver.Clique(fi, "Grid1_Click")
                                                     For r = 1 To 2
                                                         fi.Grid2.Row = r
                                                         fi.Grid2.Col = 3
@@ -189,7 +182,7 @@ Public Class EntrevistaTests
                                                     Next
                                                     fi.CRTBAR1.CR_ClicaBotao(1)
                                                 End Sub)
-            Clique(cv, "tvCV_NodeClick", no)
+            UiDriver.Clique(cv, "tvCV_NodeClick", no)
             cv.CRTBAR1.CR_ClicaBotao(4)
             Assert.Equal({"2", "Boa comunicação"}, lidas)
             cv.Close()
@@ -278,7 +271,7 @@ Public Class EntrevistaTests
                                                                           f.Grid1.Row = r
                                                                           Return f.Grid1.Text = "T7F"
                                                                       End Function)
-            Clique(f, "Grid1_Click")
+            UiDriver.Clique(f, "Grid1_Click")
             ui.RespostaMensagem = "No"
             f.CRTBAR1.CR_ClicaBotao(5)
             Assert.Equal({"Exclusão de Ficha"}, ui.Mensagens)

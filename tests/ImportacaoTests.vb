@@ -197,7 +197,7 @@ Public Class ImportacaoTests
             Assert.Equal("WEB001 - Analista de Sistemas (site)", no.Text)
 
             ' A click on the node loads the mapping for editing.
-            f.GetType().GetMethod("TVCargos_NodeClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {no})
+            UiDriver.Clique(f, "TVCargos_NodeClick", no)
             Assert.Equal("Analista de Sistemas (site)", f.txDenominacao.Text)
             Assert.False(f.txCodPublico.Enabled)
             f.txDenominacao.Text = "Analista de Sistemas Pleno"
@@ -205,7 +205,7 @@ Public Class ImportacaoTests
             Assert.Equal("Analista de Sistemas Pleno", Valor("SELECT Denominacao FROM RES_CARGO_SELECAO WHERE CodCargoSelecao = 'WEB001'"))
             Assert.Equal("WEB001 - Analista de Sistemas Pleno", f.TVCargos.Nodes("SWEB001").Text)
 
-            f.GetType().GetMethod("TVCargos_NodeClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.TVCargos.Nodes("SWEB001")})
+            UiDriver.Clique(f, "TVCargos_NodeClick", f.TVCargos.Nodes("SWEB001"))
             ui.RespostaMensagem = "Yes"
             f.CRTBAR1.CR_ClicaBotao(5)
             Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM RES_CARGO_SELECAO WHERE CodCargoSelecao = 'WEB001'")))

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The reports of issue 8, through the forms as the program opens them: Relatórios > Currículo
 ''' (one segment for the company), IMPRIME of the résumé window (the full résumé of the open
@@ -112,7 +110,7 @@ Public Class RelatoriosTests
             mdi.mnuCurOpc(2).PerformClick()
             Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
             UiDriver.Campo(cv, "txtMatricula").Text = "9881"
-            cv.CRMATR1.GetType().GetMethod("ProcuraDigitada", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(cv.CRMATR1, Nothing)
+            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
             Assert.Equal(9881, Curric.A_CCrl.CV_colCodPessoa)
 
             ' IMPRIME of the résumé window opens the print form beside it.

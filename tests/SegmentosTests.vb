@@ -562,14 +562,13 @@ Public Class SegmentosTests
         Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (9016, 'Ana Souza')")
         Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', 9016, 9016, 'Ana Souza', '1')")
         Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (9016, NULL, '2026-03-10')")
-        Dim clique = Sub(f As Object, metodo As String, args() As Object) f.GetType().GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, args)
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
             mdi.mnuCurOpc(0).PerformClick()
             Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
             UiDriver.Campo(cv, "txtMatricula").Text = "9016"
-            clique(cv.CRMATR1, "ProcuraDigitada", Nothing)
-            clique(cv, "tvCV_NodeClick", {cv.tvCV.Nodes("RE")})
+            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+            UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("RE"))
 
             ' Referências > Incluir opens the editor modally; a reference is typed, then Sair, and
             ' Yes to "save?" saves it and unloads the editor.

@@ -33,6 +33,11 @@ Friend NotInheritable Class UiDriver
         Return f.Controls.Find(nome, True)(0)
     End Function
 
+    ''' <summary>Runs a form's (or control's) private handler, as the user's click does.</summary>
+    Public Shared Sub Clique(f As Object, metodo As String, ParamArray args() As Object)
+        f.GetType().GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(f, args)
+    End Sub
+
     Public Shared Sub Clica(f As Form, nome As String)
         Dim b = CType(Campo(f, nome), Button)
         f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
