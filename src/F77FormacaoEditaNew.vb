@@ -80,6 +80,7 @@ Partial Friend Class f77FormacaoEditaNew
                 ' The course list is filtered by group, so a group must be picked first. Leaving
                 ' here skips PL1.Ativa.
                 If Trim(txGrupoCursos.Text) = "" Then
+                    Me.MousePointer = 0
                     VB6Methods.MsgBox6("Informe o Grupo de Cursos!", MsgBoxStyle.Critical, "Crítica")
                     Exit Sub
                 End If
@@ -292,6 +293,7 @@ L_Erro:
                 ' -1 means no next sequence was returned. The screen presses toolbar button 1 and
                 ' leaves without clearing the fields.
                 If liRetorno = -1 Then
+                    Me.MousePointer = 0
                     CRTBAR1.CR_ClicaBotao(1)
                     Exit Sub
                 Else
