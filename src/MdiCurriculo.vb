@@ -383,8 +383,8 @@ TrataErro:
         lii.cbSize = VBLibrary.VB6Methods.Len6(lii)
         Call CR77LibWAPI.GetLastInputInfo(lii)
         ' Idle seconds are rounded milliseconds since the last input, for example 125400 ms gives
-        ' 125. CShort raises an overflow once this passes 32767 seconds.
-        nSegInativo = CShort(FormatNumber((CR77LibWAPI.GetTickCount() - lii.dwTime) / 1000, 0))
+        ' 125. The value is capped at 32767 seconds so that it fits in a Short.
+        nSegInativo = CShort(FormatNumber(Math.Min(32767.0, (CR77LibWAPI.GetTickCount() - lii.dwTime) / 1000), 0))
 
         ' Lock checks run only while the module is not already locked by inactivity or restricted
         ' hours.
