@@ -15,8 +15,9 @@ Module Pathing
         Dim sLocalDrive As String
         Dim remoteName As System.Text.StringBuilder = New System.Text.StringBuilder(512)
         Dim length As Integer = remoteName.Capacity
-        ' originalPath must hold at least two characters, because indexes 0 and 1 are read before
-        ' any check.
+        ' A path shorter than two characters cannot start with a drive letter, so it is returned
+        ' as given.
+        If originalPath.Length < 2 Then GoTo ReturnPath
         Dim ch As Char = originalPath(0)
 
         If originalPath(1) <> ":"c _
@@ -36,7 +37,7 @@ Module Pathing
         Dim pathRoot As String = System.IO.Path.GetPathRoot(originalPath)
 
         Dim filesystemInfoPart As String
-        filesystemInfoPart = fullPath.Substring(pathRoot.Length)
+        filesystemInfoPart = fullPath.Substring(pathRoot.TrimEnd(System.IO.Path.DirectorySeparatorChar, System.IO.Path.AltDirectorySeparatorChar).Length)
 
         GetUNCPath2 = (remoteName.ToString().Trim()) & filesystemInfoPart
         Exit Function
