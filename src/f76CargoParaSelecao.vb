@@ -274,6 +274,7 @@ L1:
                         CRTBAR1.CR_ClicaBotao(7)
                     End If
                 End With
+                Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
             Case "CANCELA"
                 sLimpaTela()
                 Me.frEdicao.Enabled = False
@@ -285,6 +286,7 @@ L1:
 		
         Exit Sub
 L14:
+        Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
         Dim r As Short = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Operação", 0)
     End Sub
 		
