@@ -75,6 +75,9 @@ Partial Friend Class f76Login
         ' Lets the hourglass appear before the blocking Open.
         VBLibrary.VB6Methods.DoEvents6()
         With CVImport.Login
+            If Not .Cnx Is Nothing Then
+                If .Cnx.State <> ADODB.ObjectStateEnum.adStateClosed Then .Cnx.Close()
+            End If
             .Cnx = New ADODB.ConnectionClass
             With .Cnx
                 .CursorLocation = ADODB.CursorLocationEnum.adUseClient
