@@ -188,7 +188,7 @@ PROC_ERR:
     Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
         On Error Resume Next
         oConhEsp = Nothing
-        My.Forms.f77OutrExperEdita = Nothing
+        My.Forms.f77ConhecEspEdita = Nothing
     End Sub
 
     Private Sub PL1_Change(ByVal Indice As Short, ByVal Status As Boolean) Handles PL1.Change
