@@ -121,8 +121,8 @@ ErrorHandler:
 			cbQuadro.ListIndex = CV_colOpcCurr
 			'UPGRADE_WARNING: Comparação do tipo integral no CurrIf pode provocar resultados inesperados. Clique para obter mais informações.
 		ElseIf CR77LibLogin.HSIS.CustomID = "CST0003" And CV_colOpcCurr = crEnumCVSegmento.cr13IdiomasK Then 
-			' The Idiomas segment selects index 9, the first "Idiomas" entry.
-			cbQuadro.ListIndex = 9
+			' The Idiomas segment selects index 10, the second "Idiomas" entry.
+			cbQuadro.ListIndex = 10
 		Else
 			'UPGRADE_WARNING: Comparação do tipo integral no CurrIf pode provocar resultados inesperados. Clique para obter mais informações.
 			cbQuadro.ListIndex = CV_colOpcCurr
