@@ -338,9 +338,9 @@ Friend Class f77CurriculoNovo
 			.TotalSet = True
 			.MontaSet()
 			Do While .Retorno = 0
-				' The key joins event and course with no separator. The Tag keeps all three codes
+				' The key joins event, course and company with separators. The Tag keeps all three codes
 				' with "@" and "%" separators so that tvCV_NodeClick can split them.
-				Node = tvCV.Nodes.Add("TR", 4, "TR" & .CodEvento & .CodCurso, .CodCurso & " - " & .TituloCurso, 0, 0)
+				Node = tvCV.Nodes.Add("TR", 4, "TR" & .CodEvento & "@" & .CodCurso & "%" & .CodEmpresa, .CodCurso & " - " & .TituloCurso, 0, 0)
 				Node.Tag = .CodEvento & "@" & .CodCurso & "%" & .CodEmpresa
 				Node.Image = 8
 				Node.Expanded = True
@@ -1396,6 +1396,7 @@ L1:
                 .TotalSet = True
                 .MontaSet()
                 lblRegistro.Caption = ""
+                txObservacao.Text = ""
                 If .Retorno = 0 Then
                     ' The observation is stored in four parts and shown joined in order.
                     txObservacao.Text = .Observacao1 + .Observacao2 + .Observacao3 + .Observacao4
@@ -1512,20 +1513,22 @@ L1:
                 ' value here. fExcluiTreinamento deletes by event, course and company instead.
                 CV_colOpcCurr = crEnumCVSegmento.cr6Treinamentos
                 Linha = 9
-                ' Node.Tag for a training entry is "CodEvento@CodCurso%CodEmpresa", built in
-                ' sCarregaCurriculo. With Tag "12@A7%01" the cuts give event "12", course "A7" and
-                ' company "01". The parse assumes the event and course codes contain neither "@"
-                ' nor "%". A Tag without "@" makes PosArroba 0, so Left gets a length of -1,
-                ' raises, and lands in L31.
-                PosArroba = InStr(Node.Tag, "@")
-                Linha = 10
-                CV_colCodEvento = Trim(Strings.Left(Node.Tag, PosArroba - 1))
-                Linha = 11
-                PosPercent = InStr(Node.Tag, "%")
-                Linha = 111
-                CV_colCodCurso = Trim(Mid(Node.Tag, PosArroba + 1, PosPercent - (PosArroba + 1)))
-                Linha = 112
-                CV_colCodEmpresa = Trim(Mid(Node.Tag, PosPercent + 1))
+                If Node.Parent.Key <> "Root" Then
+                    ' Node.Tag for a training entry is "CodEvento@CodCurso%CodEmpresa", built in
+                    ' sCarregaCurriculo. With Tag "12@A7%01" the cuts give event "12", course "A7" and
+                    ' company "01". The parse assumes the event and course codes contain neither "@"
+                    ' nor "%". A Tag without "@" makes PosArroba 0, so Left gets a length of -1,
+                    ' raises, and lands in L31.
+                    PosArroba = InStr(Node.Tag, "@")
+                    Linha = 10
+                    CV_colCodEvento = Trim(Strings.Left(Node.Tag, PosArroba - 1))
+                    Linha = 11
+                    PosPercent = InStr(Node.Tag, "%")
+                    Linha = 111
+                    CV_colCodCurso = Trim(Mid(Node.Tag, PosArroba + 1, PosPercent - (PosArroba + 1)))
+                    Linha = 112
+                    CV_colCodEmpresa = Trim(Mid(Node.Tag, PosPercent + 1))
+                End If
                 Linha = 12
             Case Is = "OE"
                 Linha = 13
