@@ -22,6 +22,7 @@ Partial Friend Class f77CursoEdita
                 ' A result of -1 is treated as failure, and the form cancels instead of opening an
                 ' empty record.
                 If viNroSeq = -1 Then
+                    liModoEdicao = 1
                     CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_CANCELA)
                     Exit Sub
                 End If
@@ -182,7 +183,7 @@ L_Erro:
             Case 2
                 'Codigo Treinamento/Capacitacao
                 PL1.Tipo = CRPLst80.crEnumTipoPickList.CR_TIPO_SQL
-                PL1.Titulo = "Estados"
+                PL1.Titulo = "Treinamento/Capacitação"
                 PL1.Sql = "TRCAEXSI"
 
             Case 3, 4, 5
@@ -194,7 +195,7 @@ L_Erro:
                 ' string literal.
                 PL1.Sql = "TRN_INSTRUTOR WHERE itrCodEmpresa = '" & Replace(P_EmpCurso, "'", "''") & "'"
                 PL1.SqlOrdCod = "ORDER BY itrCodInstrutor ASC"
-                PL1.SqlOrdAlfa = "ORDER BY itrCodInstrutor ASC"
+                PL1.SqlOrdAlfa = "ORDER BY itrNome ASC"
         End Select
         PL1.Ativa()
 
@@ -341,6 +342,7 @@ L_Erro:
                         liModoEdicao = 0
                         '16/11/98 - Setagem do Retorno
                         CV_colRetorno = True
+                        CRTBAR1.CR_SetBarra("00022")
                         CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.TBB_SAI)
                     End If
                 End With
