@@ -89,12 +89,14 @@ Partial Friend Class f77EntrAdmFichaImp
                 If Not VB6Methods.IsDate6(txeDataInicio.FormattedText) Then
                     oErr.CR_Msg(22, vbInformation, "Crítica")
                     txeDataInicio.SetFocus()
+                    Me.MousePointer = 0
                     Exit Sub
                 End If
 
                 If Not VB6Methods.IsDate6(txeDataFinal.FormattedText) Then
                     oErr.CR_Msg(22, vbInformation, "Crítica")
                     txeDataFinal.SetFocus()
+                    Me.MousePointer = 0
                     Exit Sub
                 End If
 				
@@ -383,10 +385,10 @@ L1:
 			
 			If Not .Action(1) Then
                 Msg = oErr.CR_ExibeErros(.CodErro, .MsgErro, 16, "Impressão", 0)
+			Else
+				'-- atualiza auditoria
+				oAudit.CR_Registra("Emissão Ficha de Admissão/Ficha: " & txCodFicha.Text)
 			End If
-			
-			'-- atualiza auditoria
-            oAudit.CR_Registra("Emissão Ficha de Admissão/Ficha: " & txCodFicha.Text)
 			
 		End With
 		
