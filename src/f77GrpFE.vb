@@ -200,6 +200,7 @@ Trata_Final:
 ' Trata_Final.
 Trata_Erro:
         CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+        fLoading = False
         Resume Trata_Final
     End Sub
 
@@ -311,6 +312,8 @@ Trata_Erro:
 
         On Error GoTo Trata_Erro
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+        Dim bGridAtivo As Boolean = Grid1.Enabled
+        Grid1.Enabled = False
 
         ' Clear also wipes the header row, so sMontaCabec must run after it.
         Grid1.Clear()
@@ -326,6 +329,7 @@ Trata_Erro:
             ' A nonzero Retorno here leaves only the header row. This exit skips Trata_Final, so
             ' the pointer is reset here.
             If .Retorno <> 0 Then
+                Grid1.Enabled = bGridAtivo
                 MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
                 Exit Sub
             End If
@@ -357,18 +361,20 @@ Trata_Erro:
                     Grid1.Rows = iCount + 1
                 End If
                 .LeProximo()
-                ' This lets the window repaint during a long load, but grid and toolbar events can
+                ' This lets the window repaint during a long load, but toolbar events can
                 ' then run while the grid is only partly filled.
                 VBLibrary.VB6Methods.DoEvents6()
             Loop
         End With
 
 Trata_Final:
+        Grid1.Enabled = bGridAtivo
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 
 Trata_Erro:
         CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Exibição da Tela", 0)
+        Grid1.Enabled = bGridAtivo
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 
     End Sub
