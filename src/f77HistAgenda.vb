@@ -184,6 +184,7 @@ Friend Class f77HistAgenda
 		
 		Exit Sub
 L5:         Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+		Resume L4
 		
 		
 	End Sub
