@@ -190,7 +190,7 @@ L1:
                         End If
 
                         If .Retorno = 0 Then
-                            oAudit.CR_Registra("Currículo/Agendamento/Exclui/Histórico/" & _
+                            oAudit.CR_Registra("Currículo/Agendamento/Histórico/" & _
                                                If(lfModoEdicao = 1, "Inclui", "Edita") & "/Matr.: " & A_CCrl.CV_colNroMatric & "/Codigo.:" & A_CCrl.CV_agdCodigo & " Data: " & A_CCrl.CV_agdData & " Hora: " & A_CCrl.CV_agdHora)
                             CRTBAR1.CR_ClicaBotao(7)
                         End If
@@ -218,6 +218,7 @@ L1:
         Exit Sub
 
 L3:
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
         oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
 
     End Sub
