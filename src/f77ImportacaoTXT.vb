@@ -333,12 +333,14 @@ TrataErro:
             Else
                 sSql = "SELECT * FROM TIPO_PESSOA ORDER BY tppCodTipoPessoa ASC"
             End If
+            rs.Close()
+            rs = Nothing
         End If
 
         rs = HSIS.BDConexao.Execute(sSql, , 0)
 
         iCont = 0
-        If Not rs.EOF Then
+        If Not rs Is Nothing AndAlso Not rs.EOF Then
             Do Until rs.EOF
                 cbTipoPessoa.AddItem(rs("tppCodTipoPessoa").Value & "-" & rs("tppDenominacao").Value)
                 iCont = iCont + 1
