@@ -276,11 +276,11 @@ L1:
 			Case 1
 				PL1.Tipo = CRPLst80.crEnumTipoPickList.tplSQL
 				PL1.Sql = "ESTADO"
-				PL1.Titulo = "Classificação do Curso"
+				PL1.Titulo = "Estados"
 			Case 2
 				PL1.Tipo = CRPLst80.crEnumTipoPickList.tplSQL
 				PL1.Sql = "ESTADO"
-				PL1.Titulo = "Classificação do Curso"
+				PL1.Titulo = "Estado de Transferência"
 		End Select
 		PL1.Ativa()
 	End Sub
