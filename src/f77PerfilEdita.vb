@@ -148,6 +148,7 @@ Trata_Botao_SALVA:
             CV_colRetorno = True
             ' The form closes through the exit button, so it follows the same unload path as a
             ' user exit.
+            CRTBAR1.CR_SetBarra("00021")
             CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSAIR)
         End If
 Fim:
