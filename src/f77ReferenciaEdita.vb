@@ -177,6 +177,7 @@ Form_CRTBAR1_Clicado_Error:
             ' -1 means no next sequence number could be found, so the insert is abandoned through
             ' the Cancel button.
             If liNumReg = -1 Then
+                liModoEdicao = 1 ' Seta Modo Edicao
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crtbCancela)
                 Exit Sub
             End If
