@@ -40,6 +40,8 @@ Friend Class f77TipoAgendamento
 		On Error GoTo ErrorHandler
 		
 		Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+		grTipo.Enabled = False
+		cbFilial.Enabled = False
 		
 		With grTipo
 			' Cutting back to the header row clears the previous branch's rows before the grid is
@@ -133,6 +135,8 @@ LbExit:
         ' restored.
         CRTBAR1.CR_SetBarra("12222")
         Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        grTipo.Enabled = True
+        cbFilial.Enabled = True
         Exit Sub
 
 ErrorHandler:
