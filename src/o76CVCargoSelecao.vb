@@ -115,6 +115,7 @@ Friend Class o76CVCargoSelecao
 				Exit Sub
 			End If
 		End If
+		If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
 		mvarDset = Nothing
 		mvarDset = New ADODB.Recordset
 		'
@@ -172,6 +173,7 @@ TrataErro:
 			mvarChaveExiste = True
 			BuscaChave = True
 		End If
+		Rs.Close()
 		mvarBuscaChave = True
 Sair:
 		Exit Function
@@ -347,6 +349,7 @@ TrataErro:
 	End Sub
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
+		If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
 		mvarDset = Nothing
 	End Sub
     Public Sub New()
