@@ -228,6 +228,7 @@ Friend Class o76CVConhecEsp
 
 Err_Continue:
 
+        If Not rs Is Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         rs = Nothing
 
         Exit Function
@@ -386,6 +387,7 @@ Err_Renamed:
 
 Err_Continue:
 
+        If Not ors Is Nothing AndAlso ors.State <> ADODB.ObjectStateEnum.adStateClosed Then ors.Close()
         ors = Nothing
 
         Exit Function
@@ -489,6 +491,7 @@ Grava:
             mCnx.Execute(oSQL.CR_SQLGerado, System.Reflection.Missing.Value, -1)
         Else
             iResp = CR77Lib.oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbCrLf & oSQL.CR_SQLGerado, 16, "Método: Salva", 0)
+            mRetorno = 2
             Exit Sub
         End If
 
