@@ -507,6 +507,7 @@ Monta_Comando:
 
                 erro = CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: Salva", 0)
 
+                mRetorno = 2
                 Exit Sub
 
             End If
