@@ -257,6 +257,9 @@ Friend Class o76CVDivulgacoes
 			Exit Sub
 		End If
 
+		If Not mDset Is Nothing Then
+			If mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+		End If
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 
@@ -406,6 +409,9 @@ TrataErro:
 
 TrataSaidaFuncao:
 
+		If Not mSet Is Nothing Then
+			If mSet.State = ADODB.ObjectStateEnum.adStateOpen Then mSet.Close()
+		End If
 		mSet = Nothing
 
 		Exit Function
@@ -505,6 +511,7 @@ TrataErro:
 			Else
 				oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, vbCritical, "Método: Salva", 0)
 
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
