@@ -592,6 +592,7 @@ monta_sql:
 
             If Not .CR_Traduz(wSql, False) Then
                 wResp = oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             End If
 
