@@ -381,6 +381,7 @@ Friend Class o76CVFormacaoNew
             Exit Sub
         End If
 
+        If Not mDset Is Nothing AndAlso mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
         mDset = Nothing
         mDset = New ADODB.Recordset
 
@@ -691,6 +692,7 @@ Friend Class o76CVFormacaoNew
 
             If Not .CR_Traduz(sSQL, False) Then
                 Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             End If
 
@@ -1017,7 +1019,7 @@ Friend Class o76CVFormacaoNew
 
 
     ''' <summary>
-    ''' Only the recordset reference is released. The connection belongs to whoever set BDConexao
+    ''' Only the recordset is closed and released. The connection belongs to whoever set BDConexao
     ''' and is not touched here.
     ''' </summary>
     Private Sub Class_Terminate_VB6()
@@ -1025,6 +1027,7 @@ Friend Class o76CVFormacaoNew
         'nao tenha sido explicitamente fechado, para que os recursos
         'sejam liberados.
         On Error Resume Next
+        If Not mDset Is Nothing Then mDset.Close()
         mDset = Nothing
     End Sub
 
