@@ -339,6 +339,7 @@ Friend Class o76CVGrpCrForEscolar
 		End If
 		' Drops the previous recordset, so a LeProximo loop that is still running on it cannot
 		' continue.
+		Call sFechaRecSet(mDset)
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		' Montando o select...
@@ -439,6 +440,7 @@ TrataErro:
 		' CodCursoFE, or Salva will act on the old answer.
 		mBuscaChave = True
 Fim: 
+		Call sFechaRecSet(RecSet)
 		RecSet = Nothing
 		Exit Function
 		
@@ -577,6 +579,7 @@ TrataErro:
 				mCnx.Execute(.CR_SQLGerado, ,  - 1)
 			Else
 				lngErro = CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, System.Windows.Forms.MessageBoxIcon.Stop, "Método: Salva")
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
@@ -920,7 +923,14 @@ TrataErro:
 	End Sub
 	
 	Protected Overridable Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then Call sFechaRecSet(mDset)
 		Class_Terminate_VB6()
+	End Sub
+	
+	Private Sub sFechaRecSet(ByVal pRs As ADODB.Recordset)
+		On Error Resume Next
+		If pRs Is Nothing Then Exit Sub
+		If pRs.State = ADODB.ObjectStateEnum.adStateOpen Then pRs.Close()
 	End Sub
 #End Region
 
