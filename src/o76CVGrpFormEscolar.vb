@@ -126,6 +126,9 @@ Class o76CVGrpFormEscolar
 			Exit Sub
 		End If
 		
+		If Not mDset Is Nothing Then
+			If mDset.State <> ObjectStateEnum.adStateClosed Then mDset.Close()
+		End If
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -209,6 +212,9 @@ MontaSet_Err:
 		mBuscaChave = True
 		
 BuscaChave_Fim: 
+		If Not lvDset Is Nothing Then
+			If lvDset.State <> ObjectStateEnum.adStateClosed Then lvDset.Close()
+		End If
 		lvDset = Nothing
 		
 		Exit Function
@@ -280,6 +286,7 @@ Salva_Tenta:
 		With CR77Lib.oSQL
 			If Not .CR_Traduz(lvcSQL, False) Then
 				vRet = CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 			
@@ -395,7 +402,9 @@ Exclui_Err:
 			mRetorno = 1
 		Else
 			mDset.MoveNext()
-			If mDset.EOF Then
+			If Err.Number <> 0 Then
+				mRetorno = 2
+			ElseIf mDset.EOF Then
 				mRetorno = 1
 			Else
 				Call sMoveDados()
@@ -422,6 +431,9 @@ Exclui_Err:
 
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
+        If Not mDset Is Nothing Then
+            If mDset.State <> ObjectStateEnum.adStateClosed Then mDset.Close()
+        End If
         mDset = Nothing
         mCnx = Nothing
     End Sub
