@@ -303,6 +303,7 @@ Friend Class o76CVHistProfissional
 		End If
 		
 		' Each call replaces the recordset, so any walk started by an earlier MontaSet is lost.
+		If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -635,6 +636,7 @@ SalvaMontaSQL:
 			mCnx.Execute(RC.CR_SQLGerado, , - 1)
 		Else
 			r = CR77Lib.oErr.CR_ExibeErros(1019, RC.CR_MsgErro & vbNewLine & RC.CR_SQLGerado, 16, "Método: Salva", 0)
+			mRetorno = 2
 			Exit Sub
 		End If
 		
@@ -776,7 +778,11 @@ CalcNroRegsErro:
 		
 		' Denominacao is filled only here, from the AREA join, and nothing in this class writes it
 		' back.
-		mDenominacao = mDset.Fields("cadDenominacao").Value
+		If IsDbNull(mDset.Fields("cadDenominacao").Value) Then
+			mDenominacao = ""
+		Else
+			mDenominacao = mDset.Fields("cadDenominacao").Value
+		End If
 		If IsDbNull(mDset.Fields("Observacao1").Value) Then
 			mObservacao1 = ""
 		Else
@@ -874,6 +880,7 @@ ExcluiErro:
 		On Error Resume Next
 		
 		'-#-#-# DESTRCTOR_TEMPLATE
+		If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
 		mDset = Nothing
 		
 	End Sub
