@@ -60,6 +60,7 @@ Class o76CVIdiomas
             End If
         End If
 Fim_Sub:
+        If Not mDSetConta Is Nothing AndAlso (mDSetConta.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDSetConta.Close()
         mDSetConta = Nothing
         Exit Function
 Trata_Erro:
@@ -104,8 +105,9 @@ Trata_Erro:
             BuscaChave = True
         End If
         mBuscaChave = True
-        BuscaChave = True
+        BuscaChave = mChaveExiste
 Fim_Sub:
+        If Not mDSetChave Is Nothing AndAlso (mDSetChave.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDSetChave.Close()
         mDSetChave = Nothing
         Exit Function
 Trata_Erro:
@@ -171,6 +173,7 @@ Reenviar_Alt:
                 mCnx.Execute(.CR_SQLGerado)
             Else
                 CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             End If
         End With
@@ -341,6 +344,7 @@ Trata_Erro:
             mRetorno = 2
             Exit Sub
         End If
+        If Not mDset Is Nothing AndAlso (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
         mDset = Nothing
         mDset = New ADODB.Recordset
         mSql = "SELECT E.*,A.cadDenominacao FROM CST_IDIOMAS E,NVLIDIOM A"
@@ -426,6 +430,7 @@ Trata_Erro:
     '****
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
+        If Not mDset Is Nothing AndAlso (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
         mDset = Nothing
     End Sub
     '****
