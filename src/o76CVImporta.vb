@@ -326,6 +326,7 @@ Friend Class o76CVImporta
         Do While Not AdoRs.EOF
             mCodErro = 0
             mMsgErro = ""
+            mFatal = False
 
             ' wCPF is the key in every source table and, for new people, the CPF written to
             ' the personal record.
@@ -551,7 +552,9 @@ Friend Class o76CVImporta
                                     mCodErro = 1019
                                     mMsgErro = .CR_MsgErro & vbCrLf & .CR_SQLGerado
                                     mTipoErro = CRLib80.crEnumTipoErro.tpErFatal
-                                    GoTo SAI_DO_INSERT_CAND
+                                    oCadPes.CR_RemoveMatricula(wTotNroRegs, wCodPessoa)
+                                    mFatal = True
+                                    GoTo DR_AVISA
                                 End If
                             End With
 
@@ -601,10 +604,13 @@ DR_IMP:
                 GoTo DR_AVISA
             End If
 
-' Skipped CPFs, reprocessed CPFs and CPFs that failed but were allowed to continue all resume
-' here.
+            GoTo DR_MOVE
+
+' Skipped and reprocessed CPFs resume here. Imported CPFs and CPFs that failed but were allowed
+' to continue are already counted and resume at DR_MOVE.
 DR_PROX:
             wProxRec = wProxRec + 1
+DR_MOVE:
             AdoRs.MoveNext()
 
             VB6Methods.DoEvents6()
@@ -630,8 +636,8 @@ Erro_Importa:
         Resume DR_AVISA
 ' Shared exit for every error, including cancellation. It logs the record counter, the last phase
 ' and the error. Only when TratamentoErro is 1 and mFatal is False does it go on to the next CPF.
-' mFatal is set True at the start of Importa and on each error path above. Otherwise it raises
-' Status and shows the summary.
+' mFatal is set True at the start of Importa, cleared for each CPF and set True again on fatal
+' paths above. Otherwise it raises Status and shows the summary.
 DR_AVISA:
         'Auditoria;Resumo e avisos
         oResumo.CR_GravaTexto("*** " & VB6Methods.String6(80, "-"))
@@ -644,7 +650,7 @@ DR_AVISA:
 
         If mTratamErro = 1 And Not mFatal Then
             wProxRec = wProxRec + 1
-            GoTo DR_PROX
+            GoTo DR_MOVE
         Else
             oResumo.CR_GravaTexto("*** " & VB6Methods.String6(80, "-"))
             oResumo.CR_GravaTexto("*** Encerrado por erro!")
@@ -851,6 +857,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
+            pFechaRs(AdoRs)
         End If
 
         'Copia Registros Referentes a cursos
@@ -934,6 +941,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
+            pFechaRs(AdoRs)
         End If
 
         'Copia Registros Referentes a experiencia
@@ -1020,6 +1028,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
+            pFechaRs(AdoRs)
         End If
 
         'Copia Registros Referentes a Referencias
@@ -1091,6 +1100,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
+            pFechaRs(AdoRs)
         End If
 
         'Copia Registros de Interesse (Cargos e Areas)
@@ -1165,6 +1175,7 @@ Erro_ContaRegistros:
 
         fImportaTabelas = True
 SAI_DO_FI:
+        pFechaRs(AdoRs)
         Exit Function
 Erro_FuncaoOp:
         mCodErro = Err.Number
@@ -1265,6 +1276,13 @@ Erro_fBuscaCargoInterno:
 
         Resume SAI_SUB
     End Function
+
+    Private Sub pFechaRs(ByVal pRs As ADODB.Recordset)
+        On Error Resume Next
+        If Not pRs Is Nothing Then
+            If pRs.State <> ADODB.ObjectStateEnum.adStateClosed Then pRs.Close()
+        End If
+    End Sub
 
     Private Sub Class_Initialize_VB6()
     End Sub
