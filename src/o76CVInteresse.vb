@@ -210,6 +210,9 @@ Friend Class o76CVInteresse
     End If
 
     ' Drops any set being walked, so LeProximo continues on the new set only.
+    If Not mDset Is Nothing Then
+      If mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
+    End If
     mDset = Nothing
     mDset = New ADODB.Recordset
 
@@ -301,6 +304,9 @@ MontaSet_Error:
     End If
 
 BuscaProxRegistro_Sair:
+    If Not vDset Is Nothing Then
+      If vDset.State <> ADODB.ObjectStateEnum.adStateClosed Then vDset.Close()
+    End If
     'UPGRADE_NOTE: O objeto vDset não pode ser destruído até que seja coletado pelo coletor de lixo. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
     vDset = Nothing
     Exit Function
@@ -365,6 +371,9 @@ BuscaProxRegistro_Error:
     BuscaChave = True
 
 Busca_Sair:
+    If Not vDset Is Nothing Then
+      If vDset.State <> ADODB.ObjectStateEnum.adStateClosed Then vDset.Close()
+    End If
     'UPGRADE_NOTE: O objeto vDset não pode ser destruído até que seja coletado pelo coletor de lixo. Clique aqui para obter mais informações: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
     vDset = Nothing
 
@@ -457,8 +466,10 @@ Salva_Executa:
       If .CR_Traduz(vSQL, False) = True Then
         ' The affected row count is not read, so success here only means the statement ran.
         mCnx.Execute(.CR_SQLGerado)
+        mChaveExiste = True
       Else
         Call oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva", 0)
+        mRetorno = 2
         Exit Sub
       End If
     End With
