@@ -410,6 +410,7 @@ Monta_SQL:
         mCnx.Execute(vBanco.CR_SQLGerado)
     Else
         oErr.CR_ExibeErros(1019, vBanco.CR_MsgErro & vbCrLf & vBanco.CR_SQLGerado, 16, "Método: Salva", 0)
+        mRetorno = 2
         Exit Sub
     End If
     vBanco = Nothing
