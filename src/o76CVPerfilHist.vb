@@ -285,6 +285,9 @@ Class o76CVPerfilHist
 			
 		End If
 		
+		If Not mDset Is Nothing Then
+			If mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+		End If
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -395,6 +398,9 @@ Erro_MontaSet:
 		
 Exit_Line: 
 		
+		If Not rs Is Nothing Then
+			If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+		End If
 		rs = Nothing
 		
 		Exit Function
@@ -514,6 +520,7 @@ Monta_Comando:
 				mCnx.Execute(.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adOptionUnspecified)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 			
