@@ -381,6 +381,7 @@ Salva_Grava:
         With oSQL
             If Not .CR_Traduz(PSql, False) Then
                 oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             Else
                 'Executa SQL
