@@ -113,7 +113,7 @@ Friend Class o76CstHistAgend
 
         If mDset.EOF Then
             AgendamentoValido = True
-            Exit Function
+            GoTo L1
         End If
 
         If Mid(mHoraRegistro, 3, 2) = "00" Then ''hh00
@@ -209,6 +209,7 @@ Friend Class o76CstHistAgend
 
 
 L1:
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         Exit Function
 L2:
@@ -367,6 +368,7 @@ L2:
             Exit Sub
         End If
 
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mDset = New ADODB.Recordset
 
@@ -556,6 +558,7 @@ L1:
             mCnx.Execute(oSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adOptionUnspecified)
         Else
             Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: Salva", 0)
+            mRetorno = 2
             Exit Sub
         End If
 
@@ -712,6 +715,7 @@ L0:
     Private Sub Class_Terminate_VB6()
 
         On Error Resume Next
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mCnx = Nothing
 
