@@ -278,6 +278,7 @@ MontaSet_Error:
 		
 BuscaChave_Final: 
 		' Finalizacao e liberacao de memoria
+		If Not rst Is Nothing AndAlso rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
 		rst = Nothing
 		Exit Function
 		
@@ -367,6 +368,7 @@ Salva_Monta:
 				mCnx.Execute(.CR_SQLGerado, , -1)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & Chr(13) & Chr(10) & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With 
