@@ -244,6 +244,9 @@ Friend Class o76CVFormacao
 		End If
 		
 		' Monta o dynaset para processamento das operacoes com o banco
+		If Not mDset Is Nothing Then
+			If mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
+		End If
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -347,6 +350,9 @@ TrataErro:
 ' translation returns -1 instead.
 TrataSaida: 
 		' Fecha o dynaset, se estiver aberto
+		If Not pTblOracleSQL Is Nothing Then
+			If pTblOracleSQL.State <> ADODB.ObjectStateEnum.adStateClosed Then pTblOracleSQL.Close()
+		End If
 		pTblOracleSQL = Nothing
 		BuscaProxRegistro = MItem
 		Exit Function
@@ -421,10 +427,13 @@ TrataErro:
 		End If
 		
 		mBuscaChave = True
-		BuscaChave = True
+		BuscaChave = mChaveExiste
 		
 TrataSaida: 
 		' Fecha o dynaset, se estiver aberto
+		If Not mTblOracleSQL Is Nothing Then
+			If mTblOracleSQL.State <> ADODB.ObjectStateEnum.adStateClosed Then mTblOracleSQL.Close()
+		End If
 		mTblOracleSQL = Nothing
 		Exit Function
 		
@@ -549,6 +558,7 @@ BuscaExec:
 			mCnx.Execute(TempOracleSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
 		Else
 			Dim TmpErr4 As Short : TmpErr4 = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: Salva", 0)
+			mRetorno = 2
 			Exit Sub
 		End If
 		TempOracleSQL = Nothing
