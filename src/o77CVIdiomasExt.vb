@@ -266,6 +266,9 @@ Trata_Erro:
             Exit Sub
         End If
 
+        If Not mDset Is Nothing Then
+            If mDset.State = ObjectStateEnum.adStateOpen Then mDset.Close()
+        End If
         mDset = Nothing
         mDset = New Recordset
 
@@ -350,6 +353,9 @@ Trata_Erro:
         mBuscaChave = True
 
 Trata_Saida:
+        If Not Rst Is Nothing Then
+            If Rst.State = ObjectStateEnum.adStateOpen Then Rst.Close()
+        End If
         Rst = Nothing
         Exit Function
 
@@ -466,6 +472,7 @@ ReExecuta:
             mCnx.Execute(oSQL.CR_SQLGerado)
         Else
             Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, ProcName, 0)
+            mRetorno = 2
             Exit Sub
         End If
 
