@@ -24,7 +24,7 @@ Partial Friend Class o77CVImportaTXT
         Dim iTotalRegsDest, iRegsOrigem As Integer
         Dim iCodPessoaDest As Integer
 
-        Dim iTotalRegsDP, iTotalRegsDF, iTotalRegsDC As Short
+        Dim iTotalRegsDP, iTotalRegsDF, iTotalRegsDC As Integer
         Dim nReg As Integer
         Dim nErroCadastro As Boolean
         Dim FTotalReg As Object = Nothing
@@ -84,7 +84,7 @@ Partial Friend Class o77CVImportaTXT
         Loop
         sr.Close()
 
-        iTotalRegsDP = CShort(mTotal)
+        iTotalRegsDP = CInt(mTotal)
         If mTotal = 0 Then
             mCodErro = 669 'Tabela sem Registros
             mMsgErro = ""
@@ -209,6 +209,7 @@ Partial Friend Class o77CVImportaTXT
         srDP = My.Computer.FileSystem.OpenTextFileReader(mDirArqs & "CRL_DADOS_PESSOAIS.TXT")
 
         nReg = 0
+        nRegistro = 0
 
         Do While Not srDP.EndOfStream
 
@@ -219,6 +220,8 @@ Partial Friend Class o77CVImportaTXT
             mBufferDF = srDF.ReadLine() '"CRL_PESSOA_FISICA.TXT")
 
             mBufferDC = srDC.ReadLine() '"CRL_PESSOA_CANDIDATO.TXT")
+
+            nRegistro = nRegistro + 1
 
             nErroCadastro = fImportCadPes()
 
@@ -275,6 +278,7 @@ Partial Friend Class o77CVImportaTXT
                         oResumo.CR_GravaTexto("***  Reprocessado!")
                         If Not fImportaTabelas(CPFcandidato, mCodPessoa) Then
                             mTitulo = "Importação das Tabelas"
+                            GoTo SaidaImporta
                         End If
                     End If
                     GoTo ProximoEx
@@ -515,7 +519,7 @@ MontaCadastro:
                                 mCodErro = 1019
                                 mMsgErro = .CR_MsgErro & vbNewLine & .CR_SQLGerado
                                 mTipoErro = CRLib80.crEnumTipoErro.crInterno
-                                GoTo Saida
+                                GoTo SaidaImporta
                             End If
                         End With
 
@@ -541,6 +545,7 @@ MontaCadastro:
 
                                 mCnxDst.Execute(sSQL)
                             End If
+                            oRsTemp.Close()
                         End If
                     Else
 
@@ -567,7 +572,6 @@ MontaCadastro:
             End With
 Proximo:
 
-            nRegistro = nRegistro + 1
             mGFlood = CShort(nIntervalo * nRegistro)
             RaiseEvent Progresso(mTotal, nRegistro, mGFlood, 0, bSaiProcesso)
 
@@ -581,7 +585,6 @@ Proximo:
             End If
             GoTo ProximoEx
 ProximoEx:
-            nRegistro = nRegistro + 1
             DoEvents6()
 
         Loop
@@ -601,6 +604,9 @@ SaidaOK:
         'neste ponto já foi gravado o ResumoErros
 Saida:
 
+        If srDP IsNot Nothing Then srDP.Close()
+        If srDF IsNot Nothing Then srDF.Close()
+        If srDC IsNot Nothing Then srDC.Close()
         oRsTemp = Nothing
 
         Exit Sub
@@ -622,7 +628,6 @@ SaidaImporta:
         End If
 
         If mTratamErro = 1 And Not mFatal Then
-            nRegistro = nRegistro + 1
             GoTo ProximoEx
         End If
 
