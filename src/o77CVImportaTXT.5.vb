@@ -199,6 +199,7 @@ L1:
             fBuscaCodPes = -1
         End If
 
+        RSet.Close()
         RSet = Nothing
                 
     End Function
@@ -514,10 +515,10 @@ L1:
         Exit Function
 
 ' vArquivo names the section being read when the error occurred, which is why it is reassigned
-' before each row. Error 5 gets the "incomplete data" message and any other error gets the bare
+' before each row. Error 9 gets the "incomplete data" message and any other error gets the bare
 ' number and text.
 L0:
-        If VB.Err.Number = 5 Then
+        If VB.Err.Number = 9 Then
             VBLibrary.VB6Methods.MsgBox6("Dados para importação incompletos no arquivo de " & vArquivo & vbCrLf & CStr(VB.Err.Number) & " - " & VB.ErrorToString(), MsgBoxStyle.Critical, "Importação de Curriculos (sImportCadPes)")
         Else
             VBLibrary.VB6Methods.MsgBox6(CStr(VB.Err.Number) & " - " & VB.ErrorToString(), MsgBoxStyle.Critical, "Importação de Curriculos (sImportCadPes)")
