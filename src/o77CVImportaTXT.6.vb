@@ -765,6 +765,7 @@ fValidaCadPes_Error:
 		' Only error 5 gets the message that names the record from sTitulo; any other error shows
 		' just its number and text. In both cases the checks after the failing step do not run,
 		' and report lines already written stay in the summary.
+		fValidaCadPes = False
 		If Err.Number = 5 Then
 			Call MsgBox6("Dados para importação incompletos no arquivo de " & sTitulo & vbCrLf & Err.Number & " - " & ErrorToString(), MsgBoxStyle.Critical, "Importação de Curriculos (fValidaCadPes)")
 		Else
