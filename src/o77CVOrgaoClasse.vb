@@ -634,6 +634,7 @@ L1:
         Else
             'Erro de tradução
             Call oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbNewLine & oSql.CR_SQLGerado, 16, "Método: Salva", 0)
+            mRetorno = 2
             Exit Sub
         End If
 
