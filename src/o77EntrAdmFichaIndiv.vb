@@ -100,12 +100,6 @@ Friend Class o77EntrAdmFichaIndiv
         If mvarIncluiDesligados = 0 And mvarCandidato = 0 Then
             mvarsql = mvarsql & " AND mteUltSituacao <>'3'"
         End If
-
-        ' This condition does not test Candidato, so in this method the '3' rows are left out for
-        ' candidates too when IncluiDesligados is 0.
-        If mvarIncluiDesligados = 0 Then
-            mvarsql = mvarsql & " AND mteUltSituacao <>'3'"
-        End If
         mvarsql = mvarsql & " AND einCodPessoa IN"
 
         ' Employees are picked by contract start date and candidates by registration date. BETWEEN
@@ -146,10 +140,14 @@ Friend Class o77EntrAdmFichaIndiv
             End If
             rds.MoveNext()
         Loop
+        rds.Close()
 
         Exit Function
 TrataErro:
         Call oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: BuscaFilialLotacao")
+        If Not rds Is Nothing Then
+            rds.Close()
+        End If
         mvarRetorno = 2
         Exit Function
 
