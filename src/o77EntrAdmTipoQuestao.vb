@@ -448,7 +448,7 @@ Erro_Salva:
 			metqTipoResposta = mvarDset.Fields("etqTipoResposta").Value
 		End If
 
-		If mvarDset.Fields("etqNroColunas").Value < 0 Then
+		If IsDBNull(mvarDset.Fields("etqNroColunas").Value) OrElse mvarDset.Fields("etqNroColunas").Value < 0 Then
 			metqNroColunas = 0
 		Else
 			' The "0" prefix makes a string that converts back to the number. For example, 12
