@@ -270,6 +270,9 @@ TrataErro:
 
         On Error GoTo TrataErro
 
+' The handler comes back here when CR_TrataErros returns 4, which reruns the existence check
+' and then the update.
+Retry:
         ' SE EXISTE OU NAO
         sSQL = "SELECT * FROM TIPO_PESSOA"
         sSQL = sSQL & " WHERE "
@@ -280,9 +283,6 @@ TrataErro:
             GoTo CleanUp
         End If
 
-' The handler comes back here when CR_TrataErros returns 4, which reruns the update without
-' repeating the existence check.
-Retry:
         sSQL = "UPDATE TIPO_PESSOA SET "
         sSQL = sSQL & "tppCodEspAgrupMatr ='" & Replace(mtppCodEspAgrupMatr, "'", "''") & "'"
         ' CHAVE
@@ -338,6 +338,11 @@ TrataErro:
 			mtppCodRetencao = ""
 		Else
 			mtppCodRetencao = CStr(mvarDset.Fields("tppCodRetencao").Value)
+		End If
+		If IsDbNull(mvarDset.Fields("tppReserva").Value) Then
+			mtppReserva = ""
+		Else
+			mtppReserva = CStr(mvarDset.Fields("tppReserva").Value)
 		End If
 		' CST0007 - somente este cliente possui este campo
 		If mtppCodCustom = "CST0007" Then
