@@ -133,9 +133,10 @@ Trata_Erro:
             .ReportFileName = CR77Lib.CR_f76MontaNomeExterno(COD_RELATORIO, False, 0)
             If Not .Action(1) Then
                 CR77Lib.oErr.CR_ExibeErros(.CodErro, .MsgErro, 16, "Impressão", 0)
+            Else
+                CR77Lib.oAudit.CR_Registra("Tabulação Entrevista de Admissão/Ficha: " & txCodFicha.Text)
             End If
         End With
-        CR77Lib.oAudit.CR_Registra("Tabulação Entrevista de Admissão/Ficha: " & txCodFicha.Text)
     End Sub
 
     ''' <summary>

@@ -234,6 +234,7 @@ Partial Friend Class o77CVImportaTXT
             End If
             mCodErro = 0
             mMsgErro = ""
+            mFatal = False
 
             'aqui sera verificado os dados da pessoa
             'se ja existe na Pessoa_Fisica para acumular apenas informacoes faltantes
@@ -519,6 +520,8 @@ MontaCadastro:
                                 mCodErro = 1019
                                 mMsgErro = .CR_MsgErro & vbNewLine & .CR_SQLGerado
                                 mTipoErro = CRLib80.crEnumTipoErro.crInterno
+                                oCadPes.CR_RemoveMatricula(iTotalRegsDest, iCodPessoaDest)
+                                mFatal = True
                                 GoTo SaidaImporta
                             End If
                         End With

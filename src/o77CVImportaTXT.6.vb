@@ -762,11 +762,11 @@ Partial Friend Class o77CVImportaTXT
 
 		Exit Function
 fValidaCadPes_Error:
-		' Only error 5 gets the message that names the record from sTitulo; any other error shows
-		' just its number and text. In both cases the checks after the failing step do not run,
-		' and report lines already written stay in the summary.
+		' Only error 9, a missing field, gets the message that names the record from sTitulo; any
+		' other error shows just its number and text. In both cases the checks after the failing
+		' step do not run, and report lines already written stay in the summary.
 		fValidaCadPes = False
-		If Err.Number = 5 Then
+		If Err.Number = 9 Then
 			Call MsgBox6("Dados para importação incompletos no arquivo de " & sTitulo & vbCrLf & Err.Number & " - " & ErrorToString(), MsgBoxStyle.Critical, "Importação de Curriculos (fValidaCadPes)")
 		Else
 			Call MsgBox6(Err.Number & " - " & ErrorToString(), MsgBoxStyle.Critical, "Importação de Curriculos (fValidaCadPes)")
