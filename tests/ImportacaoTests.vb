@@ -311,6 +311,28 @@ Public Class ImportacaoTests
     End Sub
 
     <Fact>
+    Public Sub TxtFiles_ALineWithTooFewFields_FailsTheValidation_AndNothingIsImported()
+        EsquecePessoas("90000000868", "90000000949")
+        Dim dir = PastaTxt({{"90000000868", "Hugo Texto"}, {"90000000949", "Iris Texto"}})
+        Dim curta = String.Join(";", LinhaPC("90000000949", "WEB001").Split(";"c).Take(5))
+        IO.File.WriteAllLines(dir & "CRL_PESSOA_CANDIDATO.TXT", {LinhaPC("90000000868", "WEB001"), curta})
+        Dim resumos As New List(Of String)
+        Using ui As New UiDriver()
+            GuardaResumo(ui, resumos)
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            ui.RespostaMensagem = "OK"
+            Dim f = ImportaTxt(ui, mdi, dir)
+            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
+            Assert.Contains("Importação de Curriculos (fValidaCadPes)", ui.Mensagens)
+            Assert.Contains("*** Houve Falha na Validação - Resumo dos Erros!", resumos(0))
+            Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PESSOA_FISICA WHERE pfiCPFNumeroDigito IN ('90000000868', '90000000949')")))
+            f.Close()
+            Sessao.Encerra(ui, mdi)
+        End Using
+        IO.Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
     Public Sub TxtFiles_AnUnknownAreaCode_IsReported()
         EsquecePessoas("90000000787")
         Dim dir = PastaTxt({{"90000000787", "Gil Texto"}}, areaCurso:="ZZ9")

@@ -165,6 +165,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub IdleTimer_AfterANightWithoutInput_KeepsTheModuleRunning()
+        Sessao.Executa("DELETE FROM SIS_OPCAO_MODULO WHERE NroModulo = 10")
+        Using ui As New UiDriver()
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            Dim ultima = GetType(CR77LibWAPI).GetField("mUltimaEntrada", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+            ' Ten hours without input, with no inactivity limit set.
+            Dim lii As New LASTINPUTINFO
+            CR77LibWAPI.GetLastInputInfo(lii)
+            ultima.SetValue(Nothing, CR77LibWAPI.GetTickCount() - 36000000)
+            UiDriver.Clique(mdi, "Timer1_Timer")
+            Assert.Equal("ATIVO", mdi.stBar.Panels(3).Text)
+            Sessao.Encerra(ui, mdi)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Calendar_ReturnsThePickedDate()
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")

@@ -135,6 +135,34 @@ Public Class RelatoriosTests
     End Sub
 
     <Fact>
+    Public Sub SegmentPrint_FromTheIdiomasSegmentOfCST0003_AsksForItsOwnIdiomasReport()
+        Using ui As New UiDriver()
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            SemPessoa()
+            CR77LibLogin.HSIS.CustomID = "CST0003"
+            Try
+                mdi.mnuCurOpc(2).PerformClick()
+                Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
+                UiDriver.Campo(cv, "txtMatricula").Text = "9881"
+                UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+                UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("IK"))
+                cv.CRTBAR1.CR_ClicaBotao(9)
+                Dim f = Application.OpenForms.OfType(Of Curric.f77CurriculoImprime)().Single()
+                f.chkCurrCompl.Value = 0
+                f.CRTBAR1.CR_ClicaBotao(9)
+                Dim texto = Relatorio()
+                f.CRTBAR1.CR_ClicaBotao(1)
+                Assert.Equal("rscrie.rpt", IO.Path.GetFileName(Arquivo(texto)))
+                cv.Close()
+                Assert.Empty(ui.Mensagens)
+            Finally
+                CR77LibLogin.HSIS.CustomID = ""
+                Sessao.Encerra(ui, mdi)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Statistics_ForOneCompany_OnePersonType_AndALotacao()
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")

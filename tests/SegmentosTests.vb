@@ -598,4 +598,33 @@ Public Class SegmentosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ResumeWindow_OneTrainingInTwoCompanies_IsListedTwice_AndItsHeaderClicksWithoutError()
+        For Each t In {"MATRICULA_EXTERNA WHERE mteCodPessoa", "PESSOA_PESS WHERE pesCodPessoa", "PESSOA_FUNC WHERE pfuCodPessoa", "TRN_PARTICIPANTE WHERE ptcCodPessoa", "CRL_OUTRA_EXPERIENCIA WHERE CodPessoa"}
+            Sessao.Executa("DELETE FROM " & t & " = 9017")
+        Next
+        Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (9017, 'Rui Lopes')")
+        Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', 9017, 9017, 'Rui Lopes', '1')")
+        Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (9017, NULL, '2026-03-10')")
+        Sessao.Executa("INSERT INTO TRN_PARTICIPANTE (ptcCodEmpresa, ptcCodPessoa, ptcCodEvento, ptcCodCurso) VALUES ('01', 9017, 'E1', 'C91'), ('02', 9017, 'E1', 'C91')")
+        Sessao.Executa("INSERT INTO CRL_OUTRA_EXPERIENCIA (CodPessoa, NroSequencial, CodArea, Descricao1) VALUES (9017, 1, 'T90', 'Voluntário')")
+        Using ui As New UiDriver()
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            mdi.mnuCurOpc(0).PerformClick()
+            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
+            UiDriver.Campo(cv, "txtMatricula").Text = "9017"
+            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+
+            ' Both participations get a node, and the segments after Treinamentos still load.
+            Assert.Equal(2, cv.tvCV.Nodes("TR").Children)
+            Assert.Equal("1 - Área de Teste", cv.tvCV.Nodes("OE1").Text)
+
+            ' The segment's own node carries no codes to split.
+            UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("TR"))
+            Assert.Empty(ui.Mensagens)
+            cv.Close()
+            Sessao.Encerra(ui, mdi)
+        End Using
+    End Sub
+
 End Class
