@@ -1,5 +1,5 @@
 ''' <summary>
-''' The résumé segments of issue 5, each through its edit form or data class as f77CurriculoNovo
+''' The customer résumé segments, each through its edit form or data class as f77CurriculoNovo
 ''' joins them, with the customer each needs (HSIS.CustomID): school education (CST0003 situação),
 ''' council registration (CST0003), trainings, profile factors, profile history and scheduling
 ''' (CST0049); then the rules: an invalid education date and an appointment past the daily limit

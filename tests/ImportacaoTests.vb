@@ -94,7 +94,7 @@ Public Class ImportacaoTests
         Return f
     End Function
 
-    ' One line of each person file; fields as jobs.md E3 and o77CVImportaTXT read them.
+    ' One line of each person file; fields as o77CVImportaTXT reads them.
     Private Shared Function LinhaDP(cpf As String, nome As String) As String
         Return String.Join(";", {cpf, nome, nome.Split(" "c)(0), "Rua A", "10", "", "Centro", "Campinas", "SP", "13000-000",
                                  "19 3333-4444", "", "", "x@y.br", "", "19 99999-0000", "", "", "", "", ""})

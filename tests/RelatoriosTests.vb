@@ -1,5 +1,5 @@
 ''' <summary>
-''' The reports of issue 8, through the forms as the program opens them: Relatórios > Currículo
+''' The reports, through the forms as the program opens them: Relatórios > Currículo
 ''' (one segment for the company), IMPRIME of the résumé window (the full résumé of the open
 ''' candidate), Relatórios > Estatísticas Escolaridade (one company, one person type, a lotação);
 ''' then the statistics refused without a company or without a person type. The report requests
