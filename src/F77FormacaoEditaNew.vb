@@ -49,7 +49,7 @@ Partial Friend Class f77FormacaoEditaNew
         '------------------------------------------------------
         'Executa PickList
         '------------------------------------------------------
-        Me.MousePointer = 11
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
         ' PL1_Change gets this index back as Indice and uses it to decide which fields receive the
         ' result. The Case numbers there must match the ones here.
         PL1.Indice = Index
@@ -80,7 +80,7 @@ Partial Friend Class f77FormacaoEditaNew
                 ' The course list is filtered by group, so a group must be picked first. Leaving
                 ' here skips PL1.Ativa.
                 If Trim(txGrupoCursos.Text) = "" Then
-                    Me.MousePointer = 0
+                    Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
                     VB6Methods.MsgBox6("Informe o Grupo de Cursos!", MsgBoxStyle.Critical, "Crítica")
                     Exit Sub
                 End If
@@ -285,7 +285,7 @@ L_Erro:
         Dim liRetorno As Short
         Dim sAux As String = ""
 
-        Me.MousePointer = 11
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 
         Select Case pOper
             Case 1 'Mostra proximo código
@@ -293,7 +293,7 @@ L_Erro:
                 ' -1 means no next sequence was returned. The screen presses toolbar button 1 and
                 ' leaves without clearing the fields.
                 If liRetorno = -1 Then
-                    Me.MousePointer = 0
+                    Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
                     CRTBAR1.CR_ClicaBotao(1)
                     Exit Sub
                 Else
@@ -470,7 +470,7 @@ TrataSaida:
         ' cleared even when loading fails. The early Exit Sub in the next-code branch runs before
         ' lfLoading is set.
         lfLoading = False
-        Me.MousePointer = 0
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 
 TrataErro:
@@ -627,14 +627,14 @@ TrataErro:
 
         ' Runs even when Status is False, so a cancelled picklist still restores the pointer set
         ' in cmdPList_Click.
-        Me.MousePointer = 0
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
     End Sub
 
     Private Sub PL1_TrapError(ByVal Tipo As Short, ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String) Handles PL1.TrapError
         ' ** Trata o erro
         Dim liRetorno As Short
         liRetorno = CR77Lib.oErr.CR_ExibeErros(CodErro, Descricao, 16, "Picklist", Tipo)
-        Me.MousePointer = 0
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
     End Sub
 
     Private Sub txCidade_Change() Handles txCidade.Change

@@ -29,7 +29,7 @@ Friend Class f76CargoParaSelecao
 	Private Sub cmdPLst_Click() Handles cmdPlst.Click
 
 		' The pointer is restored in PL1_Change or PL1_TrapError, not here.
-		Me.MousePointer = CType(VBRUN.MousePointerConstants.vbHourglass, VBRUN.MousePointerConstants)
+		Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 		
 		PL1.DBClasse = CR77LibLogin.HSIS.BDClasse
 		PL1.DBConexao = CR77LibLogin.HSIS.BDConexao
@@ -105,7 +105,7 @@ Friend Class f76CargoParaSelecao
         ' Errors are ignored so the caption, locked code field and pointer are still set. If
         ' Retorno is not zero, the fields keep whatever they held before.
         On Error Resume Next
-        Me.MousePointer = CType(VBRUN.MousePointerConstants.vbHourglass, VBRUN.MousePointerConstants)
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 		' While this flag is set, the Change handlers leave toolbar buttons 6 and 7 alone, so
 		' loading a record does not look like a pending edit.
 		lfLoading = True
@@ -123,12 +123,12 @@ Friend Class f76CargoParaSelecao
 		' The public code identifies the record being edited, so it is locked outside inclusion.
 		Me.txCodPublico.Enabled = False
 		lfLoading = False
-		Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 	End Sub
 	
 	Private Sub sCarregaCargos()
 		On Error GoTo L1
-		Me.MousePointer = CType(VBRUN.MousePointerConstants.vbHourglass, VBRUN.MousePointerConstants)
+		Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
         Dim oNode As VB6Node
 		sLimpaTela()
         With Me.TVCargos
@@ -162,7 +162,7 @@ Friend Class f76CargoParaSelecao
         If Me.TVCargos.Nodes.Count > 1 Then Me.TVCargos.SelectedItem = Me.TVCargos.Nodes.Item(2)
         Me.TVCargos.SetFocus()
 L0:
-        Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 L1:
         Dim r As Short = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Montagem da Lista", 0)
@@ -193,13 +193,13 @@ L1:
 			Me.txCodCargo.Text = CStr(PL1.Retorno1)
 			Me.lblCargo.Caption = CStr(PL1.Retorno2)
 		End If
-		Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 	End Sub
 	
 	Private Sub PL1_TrapError(ByVal Tipo As Short, ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String) Handles PL1.TrapError
 		Dim r As Short
 		r = CR77Lib.oErr.CR_ExibeErros(CodErro, Descricao, MsgBoxStyle.Critical, "Lista Cargos da Empresa", Tipo)
-		Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+		Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 	End Sub
 	
 	Private Sub CRTBAR1_Clicado(ByVal Button As VB6Button) Handles CRTBAR1.Clicado
@@ -228,7 +228,7 @@ L1:
             Case "EXCLUI"
                 If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, 3, 0) Then Exit Sub
                 If CR77Lib.oErr.CR_ExibeErros(12, "", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Confirmação", 1) = MsgBoxResult.No Then Exit Sub
-                Me.MousePointer = CType(VBRUN.MousePointerConstants.vbHourglass, VBRUN.MousePointerConstants)
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
                 With oCrgPub
                     .CodCargoSelecao = Me.txCodPublico.Text
                     .Exclui()
@@ -239,7 +239,7 @@ L1:
                         CRTBAR1.CR_ClicaBotao(7)
                     End If
                 End With
-                Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+                Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
             Case "SALVA"
                 If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, 2, 0) Then Exit Sub
                 ' Checks run in this order: public code, denomination, internal cargo. The
@@ -259,7 +259,7 @@ L1:
                     Me.cmdPlst.SetFocus()
                     Exit Sub
                 End If
-                Me.MousePointer = CType(VBRUN.MousePointerConstants.vbHourglass, VBRUN.MousePointerConstants)
+                Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
                 With oCrgPub
                     .CodCargoSelecao = Me.txCodPublico.Text
                     .Denominacao = Me.txDenominacao.Text
@@ -274,7 +274,7 @@ L1:
                         CRTBAR1.CR_ClicaBotao(7)
                     End If
                 End With
-                Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+                Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
             Case "CANCELA"
                 sLimpaTela()
                 Me.frEdicao.Enabled = False
@@ -286,7 +286,7 @@ L1:
 		
         Exit Sub
 L14:
-        Me.MousePointer = CType(VBRUN.MousePointerConstants.vbDefault, VBRUN.MousePointerConstants)
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Dim r As Short = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Operação", 0)
     End Sub
 		

@@ -60,7 +60,7 @@ Friend Class f77DivulgacoesEdita
                     Exit Sub
                 End If
 				
-                Me.MousePointer = 11
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 				
 				'***************************************************************
 				'                  OPERACAO DE INCLUSAO / ALTERACAO
@@ -102,7 +102,7 @@ Friend Class f77DivulgacoesEdita
 		End Select
 		
 L3: 
-        Me.MousePointer = 0
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 		Exit Sub
 		
@@ -121,7 +121,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 		
-        Me.MousePointer = 11
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 				
 		Dim liNumReg As Short
 		Select Case pOper
@@ -174,7 +174,7 @@ ErrorHandler:
 
 L0: 
         lfLoading = False
-        Me.MousePointer = 0
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 		Exit Sub
 		

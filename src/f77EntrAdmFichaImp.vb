@@ -89,14 +89,14 @@ Partial Friend Class f77EntrAdmFichaImp
                 If Not VB6Methods.IsDate6(txeDataInicio.FormattedText) Then
                     oErr.CR_Msg(22, vbInformation, "Crítica")
                     txeDataInicio.SetFocus()
-                    Me.MousePointer = 0
+                    Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
                     Exit Sub
                 End If
 
                 If Not VB6Methods.IsDate6(txeDataFinal.FormattedText) Then
                     oErr.CR_Msg(22, vbInformation, "Crítica")
                     txeDataFinal.SetFocus()
-                    Me.MousePointer = 0
+                    Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
                     Exit Sub
                 End If
 				
@@ -289,7 +289,7 @@ L1:
 		End If
 		
         ' Clears the hourglass set when the picklist was opened.
-        Me.MousePointer = 0
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 	End Sub
 	
@@ -298,7 +298,7 @@ L1:
 		
 		Dim Msg As Short
         Msg = oErr.CR_ExibeErros(CodErro, Descricao, 16, "Picklist", Tipo)
-        Me.MousePointer = 0
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 	End Sub
 	
@@ -393,7 +393,7 @@ L1:
 		End With
 		
 L0: 
-        Me.MousePointer = 0
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 		Exit Sub
 		
