@@ -231,14 +231,14 @@ Friend Class o76CVFormacao
 		
 		' So' tenta montar o SQL se for informada o objeto de conexao
 		If mCnx Is Nothing Then
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1002, "", 16, "Método: MontaSet", 1)
+			Call oErr.CR_ExibeErros(1002, "", 16, "Método: MontaSet", 1)
 			mRetorno = 2
 			Exit Sub
 		End If
 		
 		' So' tenta montar o sql se for informada o tipo do banco
 		If mTipoBanco = - 1 Then
-			Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(1020, "", 16, "Método: MontaSet", 1)
+			Call oErr.CR_ExibeErros(1020, "", 16, "Método: MontaSet", 1)
 			mRetorno = 2
 			Exit Sub
 		End If
@@ -265,18 +265,14 @@ Friend Class o76CVFormacao
 			mSql = mSql & " ORDER BY NroSequencial ASC"
 		End If
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Executa a pesquisa
-		If TempOracleSQL.CR_Traduz(mSql, False) Then
-			mDset = mCnx.Execute(TempOracleSQL.CR_SQLGerado)
+		If oSQL.CR_Traduz(mSql, False) Then
+			mDset = mCnx.Execute(oSQL.CR_SQLGerado)
 		Else
-			Dim TmpErr3 As Short : TmpErr3 = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: MontaSet", 0)
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: MontaSet", 0)
 			mRetorno = 2
 			Exit Sub
 		End If
-		TempOracleSQL = Nothing
 		
 		' When no row matches, Retorno is 1 and the properties keep the values they had before the
 		' call.
@@ -289,7 +285,7 @@ Friend Class o76CVFormacao
 		Exit Sub
 		
 TrataErro: 
-		Dim TmpErr4 As Short : TmpErr4 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MontaSet  " & CR77Lib.oSQL.CR_SQLGerado, 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MontaSet  " & CR77Lib.oSQL.CR_SQLGerado, 0)
 		mRetorno = 2
 		Exit Sub
 	End Sub
@@ -306,7 +302,7 @@ TrataErro:
 		' ** Codigo de retorno    : Retorna sequencial encontrado.
 		
 		Dim MItem As Short
-		Dim pTblOracleSQL As ADODB.Recordset
+		Dim rsMax As ADODB.Recordset
 		Dim mLookSQL As String
 		
 		On Error GoTo TrataErro
@@ -319,30 +315,26 @@ TrataErro:
 		' Cria a condicao para busca
 		mLookSQL = mLookSQL & " WHERE CodPessoa = " & "%" & CStr(pCodPess)
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Executa a pesquisa
-		If TempOracleSQL.CR_Traduz(mLookSQL, False) Then
-			pTblOracleSQL = mCnx.Execute(TempOracleSQL.CR_SQLGerado)
+		If oSQL.CR_Traduz(mLookSQL, False) Then
+			rsMax = mCnx.Execute(oSQL.CR_SQLGerado)
 		Else
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: BuscaProxRegistro", 0)
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: BuscaProxRegistro", 0)
 			Exit Function
 		End If
-		TempOracleSQL = Nothing
 		
 		' Verifica se localizou algum sequencial
-		If pTblOracleSQL.EOF Then
+		If rsMax.EOF Then
 			' A person with no rows, or with only NULL sequences, starts at 1.
 			MItem = 1
 		Else
-			If (IsDBNull(pTblOracleSQL.Fields("m").Value)) Then
+			If (IsDBNull(rsMax.Fields("m").Value)) Then
 				MItem = 1
 			Else
 				' The next sequence is the person's highest NroSequencial plus one, so a maximum
 				' of 3 yields 4. The sum is stored in a Short, so a maximum of 32767 overflows and
 				' goes to TrataErro.
-				MItem = pTblOracleSQL.Fields("m").Value + 1
+				MItem = rsMax.Fields("m").Value + 1
 			End If
 		End If
 		
@@ -350,15 +342,15 @@ TrataErro:
 ' translation returns -1 instead.
 TrataSaida: 
 		' Fecha o dynaset, se estiver aberto
-		If Not pTblOracleSQL Is Nothing Then
-			If pTblOracleSQL.State <> ADODB.ObjectStateEnum.adStateClosed Then pTblOracleSQL.Close()
+		If Not rsMax Is Nothing Then
+			If rsMax.State <> ADODB.ObjectStateEnum.adStateClosed Then rsMax.Close()
 		End If
-		pTblOracleSQL = Nothing
+		rsMax = Nothing
 		BuscaProxRegistro = MItem
 		Exit Function
 		
 TrataErro: 
-		Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaProxRegistro", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaProxRegistro", 0)
 		Resume TrataSaida
 		
 	End Function
@@ -378,7 +370,7 @@ TrataErro:
 		' **                        FALSO = Chave nao achada
 		
 		Dim mSql As String
-		Dim mTblOracleSQL As ADODB.Recordset
+		Dim rsChave As ADODB.Recordset
 		On Error GoTo TrataErro
 		
 		mSql = ""
@@ -388,13 +380,13 @@ TrataErro:
 		
 		' So' tenta montar o SQL se for informada o objeto de conexao
 		If mCnx Is Nothing Then
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1002, "", 16, "Método: BuscaChave", 1)
+			Call oErr.CR_ExibeErros(1002, "", 16, "Método: BuscaChave", 1)
 			Exit Function
 		End If
 		
 		' So' tenta montar o sql se for informada o tipo do banco
 		If mTipoBanco = - 1 Then
-			Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(1020, "", 16, "Método: BuscaChave", 1)
+			Call oErr.CR_ExibeErros(1020, "", 16, "Método: BuscaChave", 1)
 			Exit Function
 		End If
 		
@@ -406,19 +398,15 @@ TrataErro:
 		mSql = mSql & " " & "CodPessoa = " & "%" & CStr(CodPessoa)
 		mSql = mSql & " AND " & "NroSequencial = " & "%" & CStr(NroSequencial)
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Executa a pesquisa
-		If TempOracleSQL.CR_Traduz(mSql, False) Then
-			mTblOracleSQL = mCnx.Execute(TempOracleSQL.CR_SQLGerado)
+		If oSQL.CR_Traduz(mSql, False) Then
+			rsChave = mCnx.Execute(oSQL.CR_SQLGerado)
 		Else
-			Dim TmpErr3 As Short : TmpErr3 = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: BuscaChave", 0)
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: BuscaChave", 0)
 			GoTo TrataSaida
 		End If
-		TempOracleSQL = Nothing
 		
-		If (mTblOracleSQL.EOF) Then
+		If (rsChave.EOF) Then
 			mChaveExiste = False
 			BuscaChave = False
 		Else
@@ -431,14 +419,14 @@ TrataErro:
 		
 TrataSaida: 
 		' Fecha o dynaset, se estiver aberto
-		If Not mTblOracleSQL Is Nothing Then
-			If mTblOracleSQL.State <> ADODB.ObjectStateEnum.adStateClosed Then mTblOracleSQL.Close()
+		If Not rsChave Is Nothing Then
+			If rsChave.State <> ADODB.ObjectStateEnum.adStateClosed Then rsChave.Close()
 		End If
-		mTblOracleSQL = Nothing
+		rsChave = Nothing
 		Exit Function
 		
 TrataErro: 
-		Dim TmpErr4 As Short : TmpErr4 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaChave", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaChave", 0)
 		mBuscaChave = False
 		BuscaChave = False
 		Resume TrataSaida
@@ -465,7 +453,7 @@ TrataErro:
 		
 		' Verifica se a classe ja' executou a rotina BuscaChave
 		If Not mBuscaChave Then
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1024, "", 16, "Método: Salva", 1)
+			Call oErr.CR_ExibeErros(1024, "", 16, "Método: Salva", 1)
 			mRetorno = 2
 			Exit Sub
 		End If
@@ -476,13 +464,13 @@ TrataErro:
 			If pModo = 1 Then
 				mModo = 1
 			Else
-				Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(45, "", 16, "Método: Salva", 1)
+				Call oErr.CR_ExibeErros(45, "", 16, "Método: Salva", 1)
 				mRetorno = 2
 				Exit Sub
 			End If
 		Else
 			If pModo = 1 Then
-				Dim TmpErr3 As Short : TmpErr3 = oErr.CR_ExibeErros(15, "", 16, "Método: Salva", 1)
+				Call oErr.CR_ExibeErros(15, "", 16, "Método: Salva", 1)
 				mRetorno = 2
 				Exit Sub
 			Else
@@ -550,18 +538,14 @@ BuscaExec:
 			
 		End If
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Executa a instrucao SQL
-		If TempOracleSQL.CR_Traduz(mSql, False) Then
-			mCnx.Execute(TempOracleSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
+		If oSQL.CR_Traduz(mSql, False) Then
+			mCnx.Execute(oSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
 		Else
-			Dim TmpErr4 As Short : TmpErr4 = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: Salva", 0)
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: Salva", 0)
 			mRetorno = 2
 			Exit Sub
 		End If
-		TempOracleSQL = Nothing
 		
 		mRetorno = 0
 TrataSaida: 
@@ -595,21 +579,17 @@ TrataErro:
 		
 		' So' tenta montar o SQL se for informada o tipo do banco
 		If mTipoBanco = - 1 Then
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1020, "", 16, "Método: CalcNroRegs", 1)
+			Call oErr.CR_ExibeErros(1020, "", 16, "Método: CalcNroRegs", 1)
 			Exit Function
 		End If
 		
 		mSql = "SELECT COUNT(*) AS C "
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Traduz a instrucao SQL
-		If Not TempOracleSQL.CR_Traduz(mSql, False) Then
-			Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: CalcNroRegs", 0)
+		If Not oSQL.CR_Traduz(mSql, False) Then
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: CalcNroRegs", 0)
 			Exit Function
 		End If
-		TempOracleSQL = Nothing
 		
 TrataSaida: 
 		Exit Function
@@ -723,7 +703,7 @@ TrataErro:
 		Exit Sub
 		
 TrataErro: 
-		Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MoveDados", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MoveDados", 0)
 		mRetorno = 2
 	End Sub
 	
@@ -748,24 +728,20 @@ TrataErro:
 		mSql = mSql & " " & "CodPessoa = " & "%" & CStr(CodPessoa)
 		mSql = mSql & " AND " & "NroSequencial = " & "%" & CStr(NroSequencial)
 		
-		Dim TempOracleSQL As CRSql80.CRSql
-		TempOracleSQL = oSQL
-		
 		' Executa a instrucao SQL
-		If TempOracleSQL.CR_Traduz(mSql, False) Then
-			mCnx.Execute(TempOracleSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
+		If oSQL.CR_Traduz(mSql, False) Then
+			mCnx.Execute(oSQL.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
 		Else
-			Dim TmpErr As Short : TmpErr = oErr.CR_ExibeErros(1019, TempOracleSQL.CR_MsgErro & vbNewLine & TempOracleSQL.CR_SQLGerado, 16, "Método: Exclui", 0)
+			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbNewLine & oSQL.CR_SQLGerado, 16, "Método: Exclui", 0)
 			mRetorno = 2
 			Exit Sub
 		End If
-		TempOracleSQL = Nothing
 		
 		mRetorno = 0
 		Exit Sub
 		
 TrataErro: 
-		Dim TmpErr2 As Short : TmpErr2 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Exclui", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Exclui", 0)
 		mRetorno = 2
 	End Sub
 	
