@@ -100,10 +100,10 @@ Friend Class o76CVCargoSelecao
 	''' returns 2.
 	''' </summary>
 	Public Sub MontaSet()
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
         On Error GoTo TrataErro
 		'
-		sSQL_Renamed = ""
+		sSQL = ""
 		If mvarCn Is Nothing Then
             Call oErr.CR_ExibeErros(1002, "", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Método: MontaSet", 1)
 			mvarRetorno = 2
@@ -119,21 +119,21 @@ Friend Class o76CVCargoSelecao
 		mvarDset = Nothing
 		mvarDset = New ADODB.Recordset
 		'
-		sSQL_Renamed = "SELECT CS.*,C.Denominacao AS NomeCargo"
-        sSQL_Renamed = sSQL_Renamed & " FROM RES_CARGO_SELECAO CS, CES_CARGO C"
+		sSQL = "SELECT CS.*,C.Denominacao AS NomeCargo"
+        sSQL = sSQL & " FROM RES_CARGO_SELECAO CS, CES_CARGO C"
 
         ' The join is in the WHERE clause, so a row whose company and position pair has no
         ' CES_CARGO match is never returned.
-        sSQL_Renamed = sSQL_Renamed & " WHERE  CS.CodEmpresa=C.CodEmpresa"
-        sSQL_Renamed = sSQL_Renamed & " AND  CS.CodCargo=C.CodCargo"
+        sSQL = sSQL & " WHERE  CS.CodEmpresa=C.CodEmpresa"
+        sSQL = sSQL & " AND  CS.CodCargo=C.CodCargo"
 
 		If Not mvarTotalSet Then
 			' AND is used here because the WHERE clause already holds the join conditions.
-			sSQL_Renamed = sSQL_Renamed & " AND CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
+			sSQL = sSQL & " AND CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
 		Else
-			sSQL_Renamed = sSQL_Renamed & " ORDER BY CodCargoSelecao ASC"
+			sSQL = sSQL & " ORDER BY CodCargoSelecao ASC"
 		End If
-		mvarDset = mvarCn.Execute(sSQL_Renamed, , ADODB.CursorTypeEnum.adOpenForwardOnly)
+		mvarDset = mvarCn.Execute(sSQL, , ADODB.CursorTypeEnum.adOpenForwardOnly)
 		'
 		If mvarDset.EOF Then
 			mvarRetorno = 1
@@ -153,18 +153,18 @@ TrataErro:
 	''' changes, because Salva trusts the stored flags.
 	''' </summary>
 	Public Function BuscaChave() As Boolean
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
 		Dim Rs As ADODB.Recordset
         On Error GoTo TrataErro
-        sSQL_Renamed = ""
+        sSQL = ""
 		If mvarTipoBanco = oErr.CRBanco.CR_BAN_NENHUM Then
             Call oErr.CR_ExibeErros(1020, "", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Método: BuscaChave", 1)
 			' Leaves here without setting mvarBuscaChave, so a following Salva is refused.
 			Exit Function
 		End If
-		sSQL_Renamed = "SELECT * FROM RES_CARGO_SELECAO"
-		sSQL_Renamed = sSQL_Renamed & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
-		Rs = mvarCn.Execute(sSQL_Renamed, , ADODB.CursorTypeEnum.adOpenForwardOnly)
+		sSQL = "SELECT * FROM RES_CARGO_SELECAO"
+		sSQL = sSQL & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
+		Rs = mvarCn.Execute(sSQL, , ADODB.CursorTypeEnum.adOpenForwardOnly)
 		'
 		If Rs.EOF Then
 			mvarChaveExiste = False
@@ -190,13 +190,13 @@ TrataErro:
 		' ************************************************
 		' ROTINA USADA PARA INCLUSAO E ALTERACAO DA TABELA
 		' ************************************************
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
 		Dim lModo As Short
 		'
 		On Error GoTo TrataErro
 		' Salva never queries the key itself and never refreshes the BuscaChave flags after
 		' writing.
-		sSQL_Renamed = ""
+		sSQL = ""
 		'
 		' verifica se a chave já foi buscada uma vez
 		If Not mvarBuscaChave Then
@@ -225,27 +225,27 @@ Retry:
 		' The handler comes back here when CR_ExibeErros returns 4, rebuilding and rerunning the
 		' same statement.
 		If lModo = 1 Then 'INCLUSAO
-			sSQL_Renamed = "INSERT INTO RES_CARGO_SELECAO("
-			sSQL_Renamed = sSQL_Renamed & "CodCargoSelecao,"
-			sSQL_Renamed = sSQL_Renamed & "Denominacao,"
-			sSQL_Renamed = sSQL_Renamed & "CodEmpresa,"
-			sSQL_Renamed = sSQL_Renamed & "CodCargo)"
-			sSQL_Renamed = sSQL_Renamed & " VALUES ("
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mCodCargoSelecao, "'", "''") & "',"
-            sSQL_Renamed = sSQL_Renamed & "'" & oLib.CR_fCheckTexto(mDenominacao) & "',"
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mCodEmpresa, "'", "''") & "',"
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mCodCargo, "'", "''") & "')"
+			sSQL = "INSERT INTO RES_CARGO_SELECAO("
+			sSQL = sSQL & "CodCargoSelecao,"
+			sSQL = sSQL & "Denominacao,"
+			sSQL = sSQL & "CodEmpresa,"
+			sSQL = sSQL & "CodCargo)"
+			sSQL = sSQL & " VALUES ("
+			sSQL = sSQL & "'" & Replace(mCodCargoSelecao, "'", "''") & "',"
+            sSQL = sSQL & "'" & oLib.CR_fCheckTexto(mDenominacao) & "',"
+			sSQL = sSQL & "'" & Replace(mCodEmpresa, "'", "''") & "',"
+			sSQL = sSQL & "'" & Replace(mCodCargo, "'", "''") & "')"
 		Else 'ALTERACAO
-			sSQL_Renamed = "UPDATE RES_CARGO_SELECAO SET "
-            sSQL_Renamed = sSQL_Renamed & "Denominacao ='" & oLib.CR_fCheckTexto(mDenominacao) & "',"
-			sSQL_Renamed = sSQL_Renamed & "CodEmpresa ='" & Replace(mCodEmpresa, "'", "''") & "',"
-			sSQL_Renamed = sSQL_Renamed & "CodCargo = '" & Replace(mCodCargo, "'", "''") & "'"
+			sSQL = "UPDATE RES_CARGO_SELECAO SET "
+            sSQL = sSQL & "Denominacao ='" & oLib.CR_fCheckTexto(mDenominacao) & "',"
+			sSQL = sSQL & "CodEmpresa ='" & Replace(mCodEmpresa, "'", "''") & "',"
+			sSQL = sSQL & "CodCargo = '" & Replace(mCodCargo, "'", "''") & "'"
 			' The key is not in the SET list, so changing CodCargoSelecao means a delete followed
 			' by an insert.
-			sSQL_Renamed = sSQL_Renamed & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
+			sSQL = sSQL & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
 		End If
 		'
-        mvarCn.Execute(sSQL_Renamed)
+        mvarCn.Execute(sSQL)
 		'
 		mvarRetorno = 0
 Sair:
@@ -311,13 +311,13 @@ TrataErro:
 		mvarRetorno = 2
 	End Sub
 	Public Sub Exclui()
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
 		'
-		sSQL_Renamed = ""
+		sSQL = ""
 		On Error GoTo TrataErro
-		sSQL_Renamed = "DELETE FROM RES_CARGO_SELECAO"
-		sSQL_Renamed = sSQL_Renamed & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
-        mvarCn.Execute(sSQL_Renamed)
+		sSQL = "DELETE FROM RES_CARGO_SELECAO"
+		sSQL = sSQL & " WHERE CodCargoSelecao ='" & Replace(mCodCargoSelecao, "'", "''") & "'"
+        mvarCn.Execute(sSQL)
 		'
 		mvarRetorno = 0
 		Exit Sub

@@ -188,7 +188,7 @@ Friend Class o76CVConhecEsp
 
     Public Function BuscaProxRegistro(ByVal pCodPess As Integer) As Short
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim sSQL As String
         Dim rs As ADODB.Recordset
@@ -233,7 +233,7 @@ Err_Continue:
 
         Exit Function
 
-Err_Renamed:
+Trata_Erro:
 
         iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaProxRegistro", 0)
 
@@ -254,7 +254,7 @@ Err_Renamed:
     ''' </summary>
     Public Sub MontaSet()
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim sSQL As String = ""
         Dim oSQL As CRSql80.CRSql
@@ -313,7 +313,7 @@ Err_Renamed:
 
         Exit Sub
 
-Err_Renamed:
+Trata_Erro:
 
         iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MontaSet", 0)
         mRetorno = 2
@@ -332,7 +332,7 @@ Err_Renamed:
     ''' </summary>
     Public Function BuscaChave() As Boolean
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim sSQL As String = ""
         Dim ors As ADODB.Recordset
@@ -392,7 +392,7 @@ Err_Continue:
 
         Exit Function
 
-Err_Renamed:
+Trata_Erro:
 
         iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaChave", 0)
         mBuscaChave = False
@@ -404,7 +404,7 @@ Err_Renamed:
 
     Public Sub Salva(ByVal pModo As Short)
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim pSQL As String = ""
         Dim oSQL As CRSql80.CRSql
@@ -504,7 +504,7 @@ Err_Continue:
 
         Exit Sub
 
-Err_Renamed:
+Trata_Erro:
 
         ' When the error display returns 4, the statement is rebuilt and run again from Grava.
         ' This can repeat as long as 4 keeps coming back. Any other answer ends with Retorno 2.
@@ -526,7 +526,7 @@ Err_Renamed:
     ''' </summary>
     Private Sub sMoveDados()
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim iResp As Short
 
@@ -619,7 +619,7 @@ Err_Renamed:
 
         Exit Sub
 
-Err_Renamed:
+Trata_Erro:
 
         iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MoveDados", 0)
         mRetorno = 2
@@ -632,7 +632,7 @@ Err_Renamed:
     ''' </summary>
     Public Sub Exclui()
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim pSQL As String = ""
         Dim oSQL As CRSql80.CRSql
@@ -661,7 +661,7 @@ Err_Renamed:
 
         Exit Sub
 
-Err_Renamed:
+Trata_Erro:
 
         iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Exclui", 0)
         mRetorno = 2

@@ -15,7 +15,7 @@ Friend Class o76CVOutrExp
     Private mTipoBanco As Short
 
 Public Function BuscaProxRegistro(ByVal pCodPess As Integer) As Short
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     Dim mSQL As String
     Dim mSet As ADODB.Recordset
     Dim vBanco As CRSql80.CRSql
@@ -50,7 +50,7 @@ Public Function BuscaProxRegistro(ByVal pCodPess As Integer) As Short
 Err_Call:
     mSet = Nothing
     Exit Function
-Err_Renamed:
+Trata_Erro:
     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaProxRegistro", 0)
     Resume Err_Call
 End Function
@@ -202,7 +202,7 @@ Public WriteOnly Property OrdemSet() As Short
 End Property
 
 Public Sub MontaSet()
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     Dim mSQL As String
     Dim vBanco As CRSql80.CRSql
     mSQL = ""
@@ -254,7 +254,7 @@ Public Sub MontaSet()
         Call sMoveDados()
     End If
     Exit Sub
-Err_Renamed:
+Trata_Erro:
     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MontaSet", 0)
     mRetorno = 2
 End Sub
@@ -271,7 +271,7 @@ End Property
 ''' insert and update.
 ''' </summary>
 Public Function BuscaChave() As Boolean
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     Dim mSQL As String
     Dim mSet As ADODB.Recordset
     Dim vBanco As CRSql80.CRSql
@@ -318,7 +318,7 @@ Public Function BuscaChave() As Boolean
 Err_Call:
     mSet = Nothing
     Exit Function
-Err_Renamed:
+Trata_Erro:
     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaChave", 0)
     mBuscaChave = False
     BuscaChave = False
@@ -330,7 +330,7 @@ End Function
 ''' the key exists.
 ''' </summary>
 Public Sub Salva(ByVal pModo As Short)
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     Dim mSQL As String
     Dim mTipo As Short
     Dim vBanco As CRSql80.CRSql
@@ -418,7 +418,7 @@ Monta_SQL:
 
 Err_Call:
     Exit Sub
-Err_Renamed:
+Trata_Erro:
     ' When the error handler answers 4, the statement is rebuilt and executed again. Any other
     ' answer sets Retorno to 2.
     If CShort(oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Salva", 0)) = 4 Then Resume Monta_SQL
@@ -431,7 +431,7 @@ End Sub
 ''' the properties never hold DBNull.
 ''' </summary>
 Private Sub sMoveDados()
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     If mDset Is Nothing Then
         mRetorno = 1
         Exit Sub
@@ -513,13 +513,13 @@ Private Sub sMoveDados()
 
     mRetorno = 0
     Exit Sub
-Err_Renamed:
+Trata_Erro:
     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MoveDados", 0)
     mRetorno = 2
 End Sub
 
 Public Sub Exclui()
-    On Error GoTo Err_Renamed
+    On Error GoTo Trata_Erro
     Dim mSQL As String
     Dim vBanco As CRSql80.CRSql
     mSQL = "DELETE FROM CRL_OUTRA_EXPERIENCIA"
@@ -540,7 +540,7 @@ Public Sub Exclui()
 
     mRetorno = 0
     Exit Sub
-Err_Renamed:
+Trata_Erro:
     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Exclui", 0)
     mRetorno = 2
 End Sub

@@ -27,9 +27,9 @@ Partial Friend Class o77CVImportaTXT
     ''' </summary>
     Private Function fContaRegistros(ByVal pCPF As String) As Integer
 
-        ' Any runtime error jumps to Err_Renamed, such as an enabled section whose file is
+        ' Any runtime error jumps to Trata_Erro, such as an enabled section whose file is
         ' absent. Totals counted before the error stay in their fields.
-        On Error GoTo Err_Renamed
+        On Error GoTo Trata_Erro
 
         Dim arq As System.IO.StreamReader
         Dim strArray() As String
@@ -143,11 +143,11 @@ Partial Friend Class o77CVImportaTXT
 
         Exit Function
 
-Exit_Renamed:
+Saida:
 
         Exit Function
 
-Err_Renamed:
+Trata_Erro:
 
         mCodErro = Err.Number
         mMsgErro = Err.Description
@@ -155,7 +155,7 @@ Err_Renamed:
 
         ' A count is never negative, so -1 cannot be mistaken for a result.
         fContaRegistros = -1
-        Resume Exit_Renamed
+        Resume Saida
 
     End Function
 

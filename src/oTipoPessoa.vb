@@ -121,8 +121,8 @@ Friend Class oTipoPessoa
 	''' the first row into the fields.
 	''' </summary>
 	Public Sub MontaSet()
-		Dim sSQL_Renamed As String
-		sSQL_Renamed = ""
+		Dim sSQL As String
+		sSQL = ""
 		'
 		If mvarCn Is Nothing Then
             MsgBox6("oTipoPessoa:Banco de Dados não informado!", MsgBoxStyle.Critical, "Método: MontaSet")
@@ -139,16 +139,16 @@ Friend Class oTipoPessoa
 			mvarDset = Nothing
 		End If
 		'
-		sSQL_Renamed = "SELECT * FROM TIPO_PESSOA"
+		sSQL = "SELECT * FROM TIPO_PESSOA"
 		'
 		If Not mvarSetTotal Then
 			' Doubling quotes keeps the code inside the SQL literal, so A'B is sent as 'A''B'.
-			sSQL_Renamed = sSQL_Renamed & " WHERE tppCodTipoPessoa = '" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
+			sSQL = sSQL & " WHERE tppCodTipoPessoa = '" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
 		Else
-			sSQL_Renamed = sSQL_Renamed & " ORDER BY tppCodTipoPessoa"
+			sSQL = sSQL & " ORDER BY tppCodTipoPessoa"
 		End If
 		'
-        mvarDset = mvarCn.Execute(sSQL_Renamed, , ADODB.CursorTypeEnum.adOpenForwardOnly)
+        mvarDset = mvarCn.Execute(sSQL, , ADODB.CursorTypeEnum.adOpenForwardOnly)
 		'
 		If mvarDset.EOF Then
 			' On an empty result the fields keep whatever values they held before.
@@ -173,19 +173,19 @@ TrataErro:
 		' ************************************************
 		' ROTINA USADA PARA INCLUSAO E ALTERACAO DA TABELA
 		' ************************************************
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
 		Dim lModo As Short
 		Dim rsDS As ADODB.Recordset
 		'
-		sSQL_Renamed = ""
+		sSQL = ""
 		'
         On Error GoTo TrataErro
 		'
 		' SE EXISTE OU NAO
-		sSQL_Renamed = "SELECT * FROM TIPO_PESSOA"
-		sSQL_Renamed = sSQL_Renamed & " WHERE "
-		sSQL_Renamed = sSQL_Renamed & " tppCodTipoPessoa ='" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
-        rsDS = mvarCn.Execute(sSQL_Renamed, , ADODB.CursorTypeEnum.adOpenForwardOnly)
+		sSQL = "SELECT * FROM TIPO_PESSOA"
+		sSQL = sSQL & " WHERE "
+		sSQL = sSQL & " tppCodTipoPessoa ='" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
+        rsDS = mvarCn.Execute(sSQL, , ADODB.CursorTypeEnum.adOpenForwardOnly)
         If rsDS.EOF Then
             If pModo = 1 Then
                 lModo = 1
@@ -204,44 +204,44 @@ TrataErro:
         End If
 		'
 		If lModo = 1 Then 'INCLUSAO
-			sSQL_Renamed = "INSERT INTO TIPO_PESSOA("
-			sSQL_Renamed = sSQL_Renamed & " tppCodTipoPessoa,"
-			sSQL_Renamed = sSQL_Renamed & " tppDenominacao,"
-			sSQL_Renamed = sSQL_Renamed & " tppTipoFisJur,"
-			sSQL_Renamed = sSQL_Renamed & " tppPesFisCadastro,"
-			sSQL_Renamed = sSQL_Renamed & " tppCodAgrupMatr,"
-			sSQL_Renamed = sSQL_Renamed & " tppCodRetencao,"
-			sSQL_Renamed = sSQL_Renamed & "tppReserva)"
-			sSQL_Renamed = sSQL_Renamed & " VALUES ("
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mtppCodTipoPessoa, "'", "''") & "',"
-            sSQL_Renamed = sSQL_Renamed & "'" & oLib.CR_fCheckTexto(mtppDenominacao) & "',"
-			sSQL_Renamed = sSQL_Renamed & CStr(mtppTipoFisJur) & ","
-			sSQL_Renamed = sSQL_Renamed & CStr(mtppPesFisCadastro) & ","
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mtppCodAgrupMatr, "'", "''") & "',"
-			sSQL_Renamed = sSQL_Renamed & "'" & Replace(mtppCodRetencao, "'", "''") & "',"
+			sSQL = "INSERT INTO TIPO_PESSOA("
+			sSQL = sSQL & " tppCodTipoPessoa,"
+			sSQL = sSQL & " tppDenominacao,"
+			sSQL = sSQL & " tppTipoFisJur,"
+			sSQL = sSQL & " tppPesFisCadastro,"
+			sSQL = sSQL & " tppCodAgrupMatr,"
+			sSQL = sSQL & " tppCodRetencao,"
+			sSQL = sSQL & "tppReserva)"
+			sSQL = sSQL & " VALUES ("
+			sSQL = sSQL & "'" & Replace(mtppCodTipoPessoa, "'", "''") & "',"
+            sSQL = sSQL & "'" & oLib.CR_fCheckTexto(mtppDenominacao) & "',"
+			sSQL = sSQL & CStr(mtppTipoFisJur) & ","
+			sSQL = sSQL & CStr(mtppPesFisCadastro) & ","
+			sSQL = sSQL & "'" & Replace(mtppCodAgrupMatr, "'", "''") & "',"
+			sSQL = sSQL & "'" & Replace(mtppCodRetencao, "'", "''") & "',"
             ' The insert never writes tppCodEspAgrupMatr. That column is written only by an update
             ' under CST0007 or by SalvaEsp.
-            sSQL_Renamed = sSQL_Renamed & "'" & oLib.CR_fCheckTexto(mtppReserva) & "')"
+            sSQL = sSQL & "'" & oLib.CR_fCheckTexto(mtppReserva) & "')"
 		Else 'ALTERACAO
-			sSQL_Renamed = "UPDATE TIPO_PESSOA SET "
-            sSQL_Renamed = sSQL_Renamed & "tppDenominacao ='" & oLib.CR_fCheckTexto(mtppDenominacao) & "',"
-			sSQL_Renamed = sSQL_Renamed & "tppTipoFisJur = " & CStr(mtppTipoFisJur) & ","
-			sSQL_Renamed = sSQL_Renamed & "tppPesFisCadastro = " & CStr(mtppPesFisCadastro) & ","
-			sSQL_Renamed = sSQL_Renamed & "tppCodAgrupMatr ='" & Replace(mtppCodAgrupMatr, "'", "''") & "',"
-			sSQL_Renamed = sSQL_Renamed & "tppCodRetencao ='" & Replace(mtppCodRetencao, "'", "''") & "',"
+			sSQL = "UPDATE TIPO_PESSOA SET "
+            sSQL = sSQL & "tppDenominacao ='" & oLib.CR_fCheckTexto(mtppDenominacao) & "',"
+			sSQL = sSQL & "tppTipoFisJur = " & CStr(mtppTipoFisJur) & ","
+			sSQL = sSQL & "tppPesFisCadastro = " & CStr(mtppPesFisCadastro) & ","
+			sSQL = sSQL & "tppCodAgrupMatr ='" & Replace(mtppCodAgrupMatr, "'", "''") & "',"
+			sSQL = sSQL & "tppCodRetencao ='" & Replace(mtppCodRetencao, "'", "''") & "',"
 			' CST0007 - somente este cliente possui este campo
 			If Not mtppCodCustom = "CST0007" Then
-				sSQL_Renamed = sSQL_Renamed & "tppReserva ='" & oLib.CR_fCheckTexto(mtppReserva) & "'"
+				sSQL = sSQL & "tppReserva ='" & oLib.CR_fCheckTexto(mtppReserva) & "'"
 			Else
-                sSQL_Renamed = sSQL_Renamed & "tppReserva ='" & oLib.CR_fCheckTexto(mtppReserva) & "',"
-                sSQL_Renamed = sSQL_Renamed & "tppCodEspAgrupMatr ='" & Replace(mtppCodEspAgrupMatr, "'", "''") & "'"
+                sSQL = sSQL & "tppReserva ='" & oLib.CR_fCheckTexto(mtppReserva) & "',"
+                sSQL = sSQL & "tppCodEspAgrupMatr ='" & Replace(mtppCodEspAgrupMatr, "'", "''") & "'"
 			End If
 			' CHAVE
-			sSQL_Renamed = sSQL_Renamed & " WHERE "
-			sSQL_Renamed = sSQL_Renamed & " tppCodTipoPessoa ='" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
+			sSQL = sSQL & " WHERE "
+			sSQL = sSQL & " tppCodTipoPessoa ='" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
 		End If
 		'
-		mvarCn.Execute(sSQL_Renamed)
+		mvarCn.Execute(sSQL)
 		'
 		mvarRetorno = 0
 		'
@@ -366,15 +366,15 @@ TrataErro:
 		mvarRetorno = 2
 	End Sub
 	Public Sub Exclui()
-		Dim sSQL_Renamed As String
+		Dim sSQL As String
 		'
-		sSQL_Renamed = ""
+		sSQL = ""
 		'
 		On Error GoTo TrataErro
 		'
-		sSQL_Renamed = "DELETE FROM TIPO_PESSOA"
-		sSQL_Renamed = sSQL_Renamed & " WHERE tppCodTipoPessoa = '" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
-		mvarCn.Execute(sSQL_Renamed)
+		sSQL = "DELETE FROM TIPO_PESSOA"
+		sSQL = sSQL & " WHERE tppCodTipoPessoa = '" & Replace(mtppCodTipoPessoa, "'", "''") & "'"
+		mvarCn.Execute(sSQL)
 		mvarRetorno = 0
 		Exit Sub
 		''''''''''''''''''''''''''''''''
