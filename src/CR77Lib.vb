@@ -364,6 +364,14 @@ Namespace Global
             End Using
         End Function
 
+        ''' <summary>Closes a recordset that is still open; Nothing or a closed one is left as it is.</summary>
+        Public Sub CR_s77FechaRecordset(ByVal pRs As ADODB.Recordset)
+            On Error Resume Next
+            If Not pRs Is Nothing Then
+                If pRs.State <> ADODB.ObjectStateEnum.adStateClosed Then pRs.Close()
+            End If
+        End Sub
+
         Private Function fNovoComando(ByVal pSQL As String, ByVal pValores() As Object) As OdbcCommand
             If CR77LibLogin.HSIS.BDConexao Is Nothing Then
                 Throw New InvalidOperationException(oErr.CR_fTextoMsg(1002))

@@ -339,7 +339,7 @@ Friend Class o76CVGrpCrForEscolar
 		End If
 		' Drops the previous recordset, so a LeProximo loop that is still running on it cannot
 		' continue.
-		Call sFechaRecSet(mDset)
+		Call CR77Lib.CR_s77FechaRecordset(mDset)
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		' Montando o select...
@@ -440,7 +440,7 @@ TrataErro:
 		' CodCursoFE, or Salva will act on the old answer.
 		mBuscaChave = True
 Fim: 
-		Call sFechaRecSet(RecSet)
+		Call CR77Lib.CR_s77FechaRecordset(RecSet)
 		RecSet = Nothing
 		Exit Function
 		
@@ -923,14 +923,8 @@ TrataErro:
 	End Sub
 	
 	Protected Overridable Sub Dispose(ByVal disposing As Boolean)
-		If disposing Then Call sFechaRecSet(mDset)
+		If disposing Then Call CR77Lib.CR_s77FechaRecordset(mDset)
 		Class_Terminate_VB6()
-	End Sub
-	
-	Private Sub sFechaRecSet(ByVal pRs As ADODB.Recordset)
-		On Error Resume Next
-		If pRs Is Nothing Then Exit Sub
-		If pRs.State = ADODB.ObjectStateEnum.adStateOpen Then pRs.Close()
 	End Sub
 #End Region
 

@@ -857,7 +857,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
-            pFechaRs(AdoRs)
+            CR77Lib.CR_s77FechaRecordset(AdoRs)
         End If
 
         'Copia Registros Referentes a cursos
@@ -941,7 +941,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
-            pFechaRs(AdoRs)
+            CR77Lib.CR_s77FechaRecordset(AdoRs)
         End If
 
         'Copia Registros Referentes a experiencia
@@ -1028,7 +1028,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
-            pFechaRs(AdoRs)
+            CR77Lib.CR_s77FechaRecordset(AdoRs)
         End If
 
         'Copia Registros Referentes a Referencias
@@ -1100,7 +1100,7 @@ Erro_ContaRegistros:
 
                 VB6Methods.DoEvents6()
             Loop
-            pFechaRs(AdoRs)
+            CR77Lib.CR_s77FechaRecordset(AdoRs)
         End If
 
         'Copia Registros de Interesse (Cargos e Areas)
@@ -1175,7 +1175,7 @@ Erro_ContaRegistros:
 
         fImportaTabelas = True
 SAI_DO_FI:
-        pFechaRs(AdoRs)
+        CR77Lib.CR_s77FechaRecordset(AdoRs)
         Exit Function
 Erro_FuncaoOp:
         mCodErro = Err.Number
@@ -1276,13 +1276,6 @@ Erro_fBuscaCargoInterno:
 
         Resume SAI_SUB
     End Function
-
-    Private Sub pFechaRs(ByVal pRs As ADODB.Recordset)
-        On Error Resume Next
-        If Not pRs Is Nothing Then
-            If pRs.State <> ADODB.ObjectStateEnum.adStateClosed Then pRs.Close()
-        End If
-    End Sub
 
     Private Sub Class_Initialize_VB6()
     End Sub
