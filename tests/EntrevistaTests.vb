@@ -136,10 +136,7 @@ Public Class EntrevistaTests
         Pessoa(9771, 1)
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            mdi.mnuCurOpc(2).PerformClick()
-            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
-            UiDriver.Campo(cv, "txtMatricula").Text = "9771"
-            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+            Dim cv = Sessao.AbreCurriculo(mdi, 2, "9771")
             Assert.Equal(9771, Curric.A_CCrl.CV_colCodPessoa)
             UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("EA"))
             Assert.True(cv.CRTBAR1.CR_BotaoAtivo(4))

@@ -5,6 +5,13 @@ Public Class MainWindowTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
     End Sub
 
+    ''' <summary>Makes the program's last seen input (CR77LibWAPI) lie this many milliseconds back.</summary>
+    Private Shared Sub UltimaEntradaHa(milissegundos As Integer)
+        Dim lii As New LASTINPUTINFO
+        CR77LibWAPI.GetLastInputInfo(lii)
+        GetType(CR77LibWAPI).GetField("mUltimaEntrada", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, CR77LibWAPI.GetTickCount() - milissegundos)
+    End Sub
+
     Private Shared Function Auditado(usuario As String, texto As String) As Boolean
         Return CInt(Sessao.Valor("SELECT COUNT(*) FROM SIS_AUDITORIA WHERE CodUsuario = '" & usuario & "' AND Descricao = '" & texto & "'")) > 0
     End Function
@@ -148,11 +155,8 @@ Public Class MainWindowTests
             Using ui As New UiDriver()
                 Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
                 Assert.Equal(1, CR77Lib.I_TempoMaxInatividade)
-                Dim ultima = GetType(CR77LibWAPI).GetField("mUltimaEntrada", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-                Dim lii As New LASTINPUTINFO
-                CR77LibWAPI.GetLastInputInfo(lii)
                 ' The last input the program saw was two minutes ago.
-                ultima.SetValue(Nothing, CR77LibWAPI.GetTickCount() - 120000)
+                UltimaEntradaHa(120000)
 
                 Assert.True(Sessao.Espera(Function() Auditado("ADMIN", "Módulo desbloqueado")))
                 Assert.True(Auditado("ADMIN", "Módulo bloqueado por limite do tempo de inatividade"))
@@ -169,11 +173,8 @@ Public Class MainWindowTests
         Sessao.Executa("DELETE FROM SIS_OPCAO_MODULO WHERE NroModulo = 10")
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            Dim ultima = GetType(CR77LibWAPI).GetField("mUltimaEntrada", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
             ' Ten hours without input, with no inactivity limit set.
-            Dim lii As New LASTINPUTINFO
-            CR77LibWAPI.GetLastInputInfo(lii)
-            ultima.SetValue(Nothing, CR77LibWAPI.GetTickCount() - 36000000)
+            UltimaEntradaHa(36000000)
             UiDriver.Clique(mdi, "Timer1_Timer")
             Assert.Equal("ATIVO", mdi.stBar.Panels(3).Text)
             Sessao.Encerra(ui, mdi)

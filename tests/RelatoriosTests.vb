@@ -107,10 +107,7 @@ Public Class RelatoriosTests
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
             SemPessoa()
-            mdi.mnuCurOpc(2).PerformClick()
-            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
-            UiDriver.Campo(cv, "txtMatricula").Text = "9881"
-            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+            Dim cv = Sessao.AbreCurriculo(mdi, 2, "9881")
             Assert.Equal(9881, Curric.A_CCrl.CV_colCodPessoa)
 
             ' IMPRIME of the résumé window opens the print form beside it.
@@ -141,10 +138,7 @@ Public Class RelatoriosTests
             SemPessoa()
             CR77LibLogin.HSIS.CustomID = "CST0003"
             Try
-                mdi.mnuCurOpc(2).PerformClick()
-                Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
-                UiDriver.Campo(cv, "txtMatricula").Text = "9881"
-                UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+                Dim cv = Sessao.AbreCurriculo(mdi, 2, "9881")
                 UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("IK"))
                 cv.CRTBAR1.CR_ClicaBotao(9)
                 Dim f = Application.OpenForms.OfType(Of Curric.f77CurriculoImprime)().Single()

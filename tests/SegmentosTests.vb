@@ -554,20 +554,23 @@ Public Class SegmentosTests
         End Using
     End Sub
 
+    ''' <summary>A staff member of company 01 whose matrícula is the person code, with none of the
+    ''' rows of the tables given (each "TABLE WHERE person column").</summary>
+    Private Shared Sub Colaborador(pessoa As Integer, nome As String, ParamArray tabelas As String())
+        For Each t In {"MATRICULA_EXTERNA WHERE mteCodPessoa", "PESSOA_PESS WHERE pesCodPessoa", "PESSOA_FUNC WHERE pfuCodPessoa"}.Concat(tabelas)
+            Sessao.Executa("DELETE FROM " & t & " = " & pessoa)
+        Next
+        Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (" & pessoa & ", '" & nome & "')")
+        Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', " & pessoa & ", " & pessoa & ", '" & nome & "', '1')")
+        Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (" & pessoa & ", NULL, '2026-03-10')")
+    End Sub
+
     <Fact>
     Public Sub ResumeWindow_EditorClosedWithYes_IsSavedAndUnloaded_AndTheNextEditorOpens()
-        For Each t In {"MATRICULA_EXTERNA WHERE mteCodPessoa", "PESSOA_PESS WHERE pesCodPessoa", "PESSOA_FUNC WHERE pfuCodPessoa", "CRL_REFERENCIA WHERE CodPessoa"}
-            Sessao.Executa("DELETE FROM " & t & " = 9016")
-        Next
-        Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (9016, 'Ana Souza')")
-        Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', 9016, 9016, 'Ana Souza', '1')")
-        Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (9016, NULL, '2026-03-10')")
+        Colaborador(9016, "Ana Souza", "CRL_REFERENCIA WHERE CodPessoa")
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            mdi.mnuCurOpc(0).PerformClick()
-            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
-            UiDriver.Campo(cv, "txtMatricula").Text = "9016"
-            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+            Dim cv = Sessao.AbreCurriculo(mdi, 0, "9016")
             UiDriver.Clique(cv, "tvCV_NodeClick", cv.tvCV.Nodes("RE"))
 
             ' Referências > Incluir opens the editor modally; a reference is typed, then Sair, and
@@ -600,20 +603,12 @@ Public Class SegmentosTests
 
     <Fact>
     Public Sub ResumeWindow_OneTrainingInTwoCompanies_IsListedTwice_AndItsHeaderClicksWithoutError()
-        For Each t In {"MATRICULA_EXTERNA WHERE mteCodPessoa", "PESSOA_PESS WHERE pesCodPessoa", "PESSOA_FUNC WHERE pfuCodPessoa", "TRN_PARTICIPANTE WHERE ptcCodPessoa", "CRL_OUTRA_EXPERIENCIA WHERE CodPessoa"}
-            Sessao.Executa("DELETE FROM " & t & " = 9017")
-        Next
-        Sessao.Executa("INSERT INTO PESSOA_PESS (pesCodPessoa, pesNomeExtenso) VALUES (9017, 'Rui Lopes')")
-        Sessao.Executa("INSERT INTO MATRICULA_EXTERNA VALUES ('01', 0, 1, '', 9017, 9017, 'Rui Lopes', '1')")
-        Sessao.Executa("INSERT INTO PESSOA_FUNC VALUES (9017, NULL, '2026-03-10')")
+        Colaborador(9017, "Rui Lopes", "TRN_PARTICIPANTE WHERE ptcCodPessoa", "CRL_OUTRA_EXPERIENCIA WHERE CodPessoa")
         Sessao.Executa("INSERT INTO TRN_PARTICIPANTE (ptcCodEmpresa, ptcCodPessoa, ptcCodEvento, ptcCodCurso) VALUES ('01', 9017, 'E1', 'C91'), ('02', 9017, 'E1', 'C91')")
         Sessao.Executa("INSERT INTO CRL_OUTRA_EXPERIENCIA (CodPessoa, NroSequencial, CodArea, Descricao1) VALUES (9017, 1, 'T90', 'Voluntário')")
         Using ui As New UiDriver()
             Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            mdi.mnuCurOpc(0).PerformClick()
-            Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
-            UiDriver.Campo(cv, "txtMatricula").Text = "9017"
-            UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+            Dim cv = Sessao.AbreCurriculo(mdi, 0, "9017")
 
             ' Both participations get a node, and the segments after Treinamentos still load.
             Assert.Equal(2, cv.tvCV.Nodes("TR").Children)

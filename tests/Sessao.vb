@@ -21,6 +21,15 @@ Friend Module Sessao
         Return mdi
     End Function
 
+    ''' <summary>Opens the résumé window from Currículos (0 Colaboradores, 2 Candidatos) and loads a matrícula.</summary>
+    Public Function AbreCurriculo(mdi As Curric.MDICurriculo, opcao As Integer, matricula As String) As Curric.f77CurriculoNovo
+        mdi.mnuCurOpc(opcao).PerformClick()
+        Dim cv = Curric.My.MyProject.Forms.f77CurriculoNovo
+        UiDriver.Campo(cv, "txtMatricula").Text = matricula
+        UiDriver.Clique(cv.CRMATR1, "ProcuraDigitada")
+        Return cv
+    End Function
+
     ''' <summary>Arquivo > Sair, answering Yes to the confirmation.</summary>
     Public Sub Encerra(ui As UiDriver, mdi As Curric.MDICurriculo)
         ui.RespostaMensagem = "Yes"
