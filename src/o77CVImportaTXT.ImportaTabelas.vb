@@ -143,6 +143,7 @@ Partial Friend Class o77CVImportaTXT
                 ' different punctuation or padding never matches. Rows for other people are
                 ' skipped without validation, progress or logging.
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     ' Data fields start at column 1, right after the CPF. The order of the
                     ' assignments below is the column order of the file.
@@ -206,7 +207,7 @@ Partial Friend Class o77CVImportaTXT
                     If Trim(sPos02) = "" Then
                         mCodErro = 0
                         ' Any failed check sets vRet, and vRet blocks the insert below. vRet is
-                        ' reset only at the start of a section.
+                        ' reset for each row.
                         vRet = True
                         oResumo.CR_GravaTexto(" ")
                         oResumo.CR_GravaTexto("Dados Formação Escolar" & vbNewLine & "Campo: DenominCurso - Posição: 02 - Linha: " & Sequencial)
@@ -510,6 +511,7 @@ Partial Friend Class o77CVImportaTXT
                 IdCPF = Trim(vRegs(0))
 
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     vCols = 1
                     ' Course file columns: 1 start date, 2 end date, 3 name, 4 area, 5 entity, 6
@@ -719,6 +721,7 @@ Partial Friend Class o77CVImportaTXT
                 IdCPF = Trim(vRegs(0))
 
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     vCols = 1
                     sPos39 = Trim(vRegs(vCols)) 'CodArea
@@ -1087,6 +1090,7 @@ Partial Friend Class o77CVImportaTXT
                 IdCPF = Trim(vRegs(0))
 
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     vCols = 1
                     sPos36 = Trim(vRegs(vCols)) 'CodAreaInteresse
@@ -1226,6 +1230,7 @@ Partial Friend Class o77CVImportaTXT
                 IdCPF = Trim(vRegs(0))
 
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     vCols = 1
                     sPos41 = Trim(vRegs(vCols)) 'CodArea
@@ -1357,6 +1362,7 @@ Partial Friend Class o77CVImportaTXT
                 IdCPF = Trim(vRegs(0))
 
                 If Trim(IdCPF) = Trim(pCPF) Then
+                    vRet = False
 
                     vCols = 1
                     sPos51 = Trim(vRegs(vCols)) 'CodArea
@@ -1470,7 +1476,8 @@ Partial Friend Class o77CVImportaTXT
 
         End If 'fim da Importação de Conhecimentos Específicos
 
-        ' vRet holds only the result of the last section that ran, since every section resets it.
+        ' vRet holds only the result of the last section that ran, and there of its last row, since
+        ' every section and every row resets it.
         ' The validation error code is set, but the function still returns True.
         If vRet = True Then
             mCodErro = 1

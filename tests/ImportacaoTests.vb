@@ -287,6 +287,27 @@ Public Class ImportacaoTests
         IO.Directory.Delete(dir, True)
     End Sub
 
+    <Fact>
+    Public Sub TxtFiles_ACourseLineThatFailsTheValidation_IsLogged_AndTheValidCourseAfterItIsImported()
+        EsquecePessoas("90000001029")
+        Dim dir = PastaTxt({{"90000001029", "Joana Texto"}})
+        IO.File.WriteAllLines(dir & "CRL_CURSO.TXT", {"90000001029;01/03/2020;31/03/2020;;T90;SENAC;Campinas;SP;Brasil;40;1;obs;1",
+                                                      "90000001029;01/04/2020;30/04/2020;Word;T90;SENAC;Campinas;SP;Brasil;20;1;obs;1"})
+        Dim resumos As New List(Of String)
+        Using ui As New UiDriver()
+            GuardaResumo(ui, resumos)
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            ui.RespostaMensagem = "OK"
+            Dim f = ImportaTxt(ui, mdi, dir)
+            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
+            Assert.Contains("Campo: DenominCurso - Posição: 04 - Linha: 1", resumos(0))
+            Assert.Equal("Word", Valor("SELECT Denominacao FROM CRL_CURSO WHERE CodPessoa = " & CodPessoa("90000001029")))
+            f.Close()
+            Sessao.Encerra(ui, mdi)
+        End Using
+        IO.Directory.Delete(dir, True)
+    End Sub
+
     ' ---- refusals ---------------------------------------------------------------------------
 
     <Fact>
