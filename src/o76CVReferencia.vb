@@ -282,7 +282,7 @@ MontaSet_Err:
         End If
 
         mBuscaChave = True
-        BuscaChave = True
+        BuscaChave = mChaveExiste
 
         '.Fim
 BuscaChave_Fim:

@@ -171,7 +171,7 @@ Public Class SegmentosTests
             o.Telefone = "11 5555-1234"
             o.Ramal = "201"
             o.Observacao = "D'Ávila indicou"
-            o.BuscaChave()
+            Assert.False(o.BuscaChave())
             o.Salva(1)
             Assert.Equal(0S, o.Retorno)
 
@@ -179,7 +179,7 @@ Public Class SegmentosTests
             Assert.Equal("D'Ávila indicou", o.Observacao)
 
             o.Ramal = "202"
-            o.BuscaChave()
+            Assert.True(o.BuscaChave())
             o.Salva(0)
             Assert.Equal(0S, o.Retorno)
             Assert.Equal("202", Sessao.Valor("SELECT Ramal FROM CRL_REFERENCIA WHERE CodPessoa = 9004"))
