@@ -144,26 +144,37 @@ Public Class ImportacaoTests
     End Function
 
     ''' <summary>
-    ''' Importação > Importa Currículos > Arquivo Texto with person type T9 and branch 1; the folder
-    ''' picked with "..." (CRL_DADOS_PESSOAIS.TXT chosen in the file dialog); Importa.
+    ''' As ADMIN: Importação > Importa Currículos > Arquivo Texto with person type T9 and branch 1; the
+    ''' folder picked with "..." (CRL_DADOS_PESSOAIS.TXT chosen in the file dialog); Importa. Once the
+    ''' summary is shown, confere gets the driver and the summary text; the folder is then removed.
     ''' </summary>
-    Private Shared Function ImportaTxt(ui As UiDriver, mdi As Curric.MDICurriculo, dir As String) As Curric.f77ImportacaoTXT
-        mdi.mnuImporOpcC(1).PerformClick()
-        Dim f = Curric.My.MyProject.Forms.f77ImportacaoTXT
-        f.cbTipoPessoa.SelectedIndex = f.cbTipoPessoa.FindString("T9-")
-        Escolhe(f, "cboFilial", "1 - ")
-        ui.Responde("Selecione Diretório Origem", Sub(d)
-                                                      Dim nome = d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                                      nome.Text = dir & "CRL_DADOS_PESSOAIS.TXT"
-                                                      Dim abre = d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open")
-                                                      d.BeginInvoke(New MethodInvoker(AddressOf abre.PerformClick))
-                                                  End Sub)
-        f.CmdBusca.PerformClick()
-        Assert.Equal(dir, f.TxtDir.Text)
-        f.cmdImporta.PerformClick()
-        Application.DoEvents()
-        Return f
-    End Function
+    Private Shared Sub ImportaTxt(dir As String, confere As Action(Of UiDriver, String))
+        Dim resumos As New List(Of String)
+        Using ui As New UiDriver()
+            GuardaResumo(ui, resumos)
+            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
+            ui.RespostaMensagem = "OK"
+            mdi.mnuImporOpcC(1).PerformClick()
+            Dim f = Curric.My.MyProject.Forms.f77ImportacaoTXT
+            f.cbTipoPessoa.SelectedIndex = f.cbTipoPessoa.FindString("T9-")
+            Escolhe(f, "cboFilial", "1 - ")
+            ui.Responde("Selecione Diretório Origem", Sub(d)
+                                                          Dim nome = d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                          nome.Text = dir & "CRL_DADOS_PESSOAIS.TXT"
+                                                          Dim abre = d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open")
+                                                          d.BeginInvoke(New MethodInvoker(AddressOf abre.PerformClick))
+                                                      End Sub)
+            f.CmdBusca.PerformClick()
+            Assert.Equal(dir, f.TxtDir.Text)
+            f.cmdImporta.PerformClick()
+            Application.DoEvents()
+            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
+            confere(ui, resumos(0))
+            f.Close()
+            Sessao.Encerra(ui, mdi)
+        End Using
+        IO.Directory.Delete(dir, True)
+    End Sub
 
     ''' <summary>True once no progress window ("Processando") is left on screen.</summary>
     Private Shared Function SemProgresso() As Boolean
@@ -263,14 +274,8 @@ Public Class ImportacaoTests
         EsquecePessoas("90000000353", "90000000434")
         Sessao.Executa("REPLACE INTO RES_CARGO_SELECAO (CodCargoSelecao, Denominacao, CodEmpresa, CodCargo) VALUES ('WEB001', 'Analista (site)', '01', '10')")
         Dim dir = PastaTxt({{"90000000353", "Carla Texto"}, {"90000000434", "Diego Texto"}})
-        Dim resumos As New List(Of String)
-        Using ui As New UiDriver()
-            GuardaResumo(ui, resumos)
-            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            ui.RespostaMensagem = "OK"
-            Dim f = ImportaTxt(ui, mdi, dir)
-            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
-            Assert.Contains("*** Concluído com sucesso!", resumos(0))
+        ImportaTxt(dir, Sub(ui, resumo)
+            Assert.Contains("*** Concluído com sucesso!", resumo)
             Assert.True(Sessao.Espera(AddressOf SemProgresso))
 
             Dim carla = CodPessoa("90000000353"), diego = CodPessoa("90000000434")
@@ -281,10 +286,7 @@ Public Class ImportacaoTests
             Assert.Equal("Excel 1", Valor("SELECT Denominacao FROM CRL_CURSO WHERE CodPessoa = " & diego))
             Assert.Equal("ACME 1", Valor("SELECT NomeEmpresa FROM CRL_EXPERIENCIA WHERE CodPessoa = " & diego))
             Assert.True(IO.Directory.GetFiles(IO.Path.GetTempPath(), "ICRL_*.TXT").Length > 0)
-            f.Close()
-            Sessao.Encerra(ui, mdi)
-        End Using
-        IO.Directory.Delete(dir, True)
+        End Sub)
     End Sub
 
     <Fact>
@@ -293,19 +295,10 @@ Public Class ImportacaoTests
         Dim dir = PastaTxt({{"90000001029", "Joana Texto"}})
         IO.File.WriteAllLines(dir & "CRL_CURSO.TXT", {"90000001029;01/03/2020;31/03/2020;;T90;SENAC;Campinas;SP;Brasil;40;1;obs;1",
                                                       "90000001029;01/04/2020;30/04/2020;Word;T90;SENAC;Campinas;SP;Brasil;20;1;obs;1"})
-        Dim resumos As New List(Of String)
-        Using ui As New UiDriver()
-            GuardaResumo(ui, resumos)
-            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            ui.RespostaMensagem = "OK"
-            Dim f = ImportaTxt(ui, mdi, dir)
-            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
-            Assert.Contains("Campo: DenominCurso - Posição: 04 - Linha: 1", resumos(0))
+        ImportaTxt(dir, Sub(ui, resumo)
+            Assert.Contains("Campo: DenominCurso - Posição: 04 - Linha: 1", resumo)
             Assert.Equal("Word", Valor("SELECT Denominacao FROM CRL_CURSO WHERE CodPessoa = " & CodPessoa("90000001029")))
-            f.Close()
-            Sessao.Encerra(ui, mdi)
-        End Using
-        IO.Directory.Delete(dir, True)
+        End Sub)
     End Sub
 
     ' ---- refusals ---------------------------------------------------------------------------
@@ -315,20 +308,11 @@ Public Class ImportacaoTests
         EsquecePessoas("90000000515", "90000000604")
         Dim dir = PastaTxt({{"90000000515", "Eva Texto"}, {"90000000604", "Fabio Texto"}})
         IO.File.WriteAllLines(dir & "CRL_PESSOA_CANDIDATO.TXT", {LinhaPC("90000000515", "WEB001")})
-        Dim resumos As New List(Of String)
-        Using ui As New UiDriver()
-            GuardaResumo(ui, resumos)
-            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            ui.RespostaMensagem = "OK"
-            Dim f = ImportaTxt(ui, mdi, dir)
-            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
+        ImportaTxt(dir, Sub(ui, resumo)
             Assert.Contains("AVISO", ui.Mensagens)
-            Assert.Contains("*** Encerrado por erro!", resumos(0))
+            Assert.Contains("*** Encerrado por erro!", resumo)
             Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PESSOA_FISICA WHERE pfiCPFNumeroDigito IN ('90000000515', '90000000604')")))
-            f.Close()
-            Sessao.Encerra(ui, mdi)
-        End Using
-        IO.Directory.Delete(dir, True)
+        End Sub)
     End Sub
 
     <Fact>
@@ -337,38 +321,20 @@ Public Class ImportacaoTests
         Dim dir = PastaTxt({{"90000000868", "Hugo Texto"}, {"90000000949", "Iris Texto"}})
         Dim curta = String.Join(";", LinhaPC("90000000949", "WEB001").Split(";"c).Take(5))
         IO.File.WriteAllLines(dir & "CRL_PESSOA_CANDIDATO.TXT", {LinhaPC("90000000868", "WEB001"), curta})
-        Dim resumos As New List(Of String)
-        Using ui As New UiDriver()
-            GuardaResumo(ui, resumos)
-            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            ui.RespostaMensagem = "OK"
-            Dim f = ImportaTxt(ui, mdi, dir)
-            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
+        ImportaTxt(dir, Sub(ui, resumo)
             Assert.Contains("Importação de Curriculos (fValidaCadPes)", ui.Mensagens)
-            Assert.Contains("*** Houve Falha na Validação - Resumo dos Erros!", resumos(0))
+            Assert.Contains("*** Houve Falha na Validação - Resumo dos Erros!", resumo)
             Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PESSOA_FISICA WHERE pfiCPFNumeroDigito IN ('90000000868', '90000000949')")))
-            f.Close()
-            Sessao.Encerra(ui, mdi)
-        End Using
-        IO.Directory.Delete(dir, True)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub TxtFiles_AnUnknownAreaCode_IsReported()
         EsquecePessoas("90000000787")
         Dim dir = PastaTxt({{"90000000787", "Gil Texto"}}, areaCurso:="ZZ9")
-        Dim resumos As New List(Of String)
-        Using ui As New UiDriver()
-            GuardaResumo(ui, resumos)
-            Dim mdi = Sessao.Inicia(ui, "ADMIN", "admin")
-            ui.RespostaMensagem = "OK"
-            Dim f = ImportaTxt(ui, mdi, dir)
-            Assert.True(Sessao.Espera(Function() resumos.Count > 0))
-            Assert.Contains("Código da Área inválido! ZZ9", resumos(0))
-            f.Close()
-            Sessao.Encerra(ui, mdi)
-        End Using
-        IO.Directory.Delete(dir, True)
+        ImportaTxt(dir, Sub(ui, resumo)
+            Assert.Contains("Código da Área inválido! ZZ9", resumo)
+        End Sub)
     End Sub
 
     <Fact>
